@@ -67,6 +67,43 @@ Public Class frmTopHundred
         reader.CloseSecurity()
         reader.CloseDirectory()
     End Sub
+    ''' <summary>
+    ''' Reads every security's close and volume on the chosen date, lists them by volume from
+    ''' highest down and cuts the list to the top hundred. A security without that date is skipped.
+    ''' </summary>
+    Sub gettopvalue()
+        Dim reader As MLReader = New MLReaderClass
+        Dim hsTable As New Hashtable
+        Dim tempSecurity As metSecurity
+        Try
+            reader.OpenDirectory(txtchoosedirectery.Text)
+            reader.ReadMaster()
+            While reader.iMaRecordsLeft > 0
+                reader.OpenSecurityByName(reader.sMaSecName)
+                Try
+                    reader = seekByDate(dtp.Value.ToString("yyyyMMdd"), reader)
+                    reader.ReadDay()
+                    tempSecurity = New metSecurity
+                    tempSecurity.stName = reader.sMaSecName
+                    tempSecurity.stClPr = reader.dSeClose
+                    tempSecurity.stVol = reader.dSeVolume
+                    hsTable(reader.sMaSecName) = tempSecurity
+                Catch ex As Exception
+                Finally
+                    reader.CloseSecurity()
+                End Try
+                reader.ReadMaster()
+            End While
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            reader.CloseDirectory()
+        End Try
+        fillLv(hsTable)
+        algoSort.sortDescending(AddressOf algoSort.compareNumeric, lv, 4)
+        TopHundredData()
+    End Sub
+
     Function TopHundredData() As Object
 
         Dim reader As MLReader = New MLReaderClass
