@@ -93,6 +93,8 @@ Public Class frmmaksNewfiftytwoweeks
                             reader.Seek(-2)
                             reader.ReadDay()
                         Catch ex As Exception
+                            ' The security's first record has been reached.
+                            Exit While
                         Finally
                             ldate = ldate.AddDays(-1)
                         End Try

@@ -136,7 +136,7 @@ Public Class frmpivotLevels
 
             For i = 0 To lb1.Items.Count - 1
 
-                objMeta.OpenSecurityBySymbol(lb1.Items(i))
+                objMeta.OpenSecurityByName(lb1.Items(i))
                 ' Any failure for one stock skips its row and moves on to the next stock. The
                 ' Finally closes each security before the next one is opened.
                 Try

@@ -1,0 +1,79 @@
+Imports System.Reflection
+
+''' <summary>
+''' Temporary chart folders and local databases, and the screens run the way a user runs them.
+''' </summary>
+Public Module TestData
+    Public Function NewFolder() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "torrono-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    ''' <summary>Points the program's local database at a new one in a fresh folder.</summary>
+    Public Function UseNewLocalDb() As String
+        Dim dir As String = NewFolder()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "db1.sql"), Path.Combine(dir, "db1.sql"))
+        conStrAccess = "Provider = Microsoft.Jet.OleDB.4.0; Data Source = " & dir & "\db1.mdb "
+        Return dir
+    End Function
+
+    ''' <summary>
+    ''' Writes a security (its symbol the name in lower case) with one bar a day from first on; each
+    ''' bar is "high low close volume".
+    ''' </summary>
+    Public Sub AddSecurity(ByVal dir As String, ByVal name As String, ByVal first As Date, ByVal ParamArray bars As String())
+        Dim w As New METALIBLib.MLWriter
+        If Not w.IsMetastockDirectory(dir) Then w.CreateDirectory(dir)
+        w.OpenDirectory(dir)
+        w.AppendSecurity(name.ToLower(), name, METALIBLib.PERIODICITY.pDaily)
+        w.OpenSecurityBySymbol(name.ToLower())
+        For i As Integer = 0 To bars.Length - 1
+            Dim v As Double() = Array.ConvertAll(bars(i).Split(" "c), Function(s) Double.Parse(s, Globalization.CultureInfo.InvariantCulture))
+            w.AppendDataRec(CInt(first.AddDays(i).ToString("yyyyMMdd")), 0, v(2), v(0), v(1), v(2), v(3), 0)
+        Next
+        w.CloseSecurity()
+        w.CloseDirectory()
+    End Sub
+
+    ''' <summary>The form's control (or other member) of that name.</summary>
+    Public Function Ctl(ByVal frm As Object, ByVal name As String) As Object
+        Return frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase).GetValue(frm)
+    End Function
+
+    ''' <summary>Shows the screen, sets its folder and date, and clicks the button.</summary>
+    Public Function RunScreen(ByVal frm As Form, ByVal folder As String, ByVal day As Date, Optional ByVal button As String = "cmdshowdata") As ListView
+        frm.Show()
+        Ctl(frm, "txtchoosedirectery").Text = folder
+        Ctl(frm, "dtp").Value = day
+        Ctl(frm, button).PerformClick()
+        Return Ctl(frm, "lv")
+    End Function
+
+    ''' <summary>Runs the report and returns the text of the sheet the Excel stand-in wrote.</summary>
+    Public Function ReportOf(ByVal report As Action) As String
+        Dim out As TextWriter = Console.Out
+        Dim captured As New StringWriter
+        Console.SetOut(captured)
+        Try
+            report()
+        Finally
+            Console.SetOut(out)
+        End Try
+        Dim lines As String() = captured.ToString.Split({ControlChars.Lf, ControlChars.Cr}, StringSplitOptions.RemoveEmptyEntries)
+        Return File.ReadAllText(lines(lines.Length - 1))
+    End Function
+
+    ''' <summary>Each row's cells from column 2 on, joined by "|".</summary>
+    Public Function Rows(ByVal lv As ListView) As List(Of String)
+        Dim list As New List(Of String)
+        For Each it As ListViewItem In lv.Items
+            Dim cells As New List(Of String)
+            For i As Integer = 2 To it.SubItems.Count - 1
+                cells.Add(it.SubItems(i).Text)
+            Next
+            list.Add(String.Join("|", cells))
+        Next
+        Return list
+    End Function
+End Module
