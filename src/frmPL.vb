@@ -343,7 +343,7 @@ Public Class frmPL
 
         Try
             r.OpenDirectory(oDir)
-            r.OpenSecurityBySymbol(sym)
+            r.OpenSecurityByName(sym)
 
             r.SeekToEnd()
             r.Seek(-1)
@@ -482,7 +482,7 @@ Public Class frmPL
                     finalNS = NBS - sSold
 
                     avp = avgPrice(sId)
-                    ' The share name is passed as the MetaStock symbol. A failed lookup returns 0,
+                    ' The share is looked up by its name in the chart folder. A failed lookup returns 0,
                     ' which values the holding at nothing.
                     cp = getPrice(sName)
 

@@ -106,7 +106,7 @@ Namespace Global.System.Data.OleDb
 
         ''' <summary>Jet's SQL as SQLite takes it.</summary>
         Private Function Translate() As String
-            Dim sql As String = Regex.Replace(CommandText, "#([^#]+)#", Function(m) "'" & Sortable(Date.Parse(m.Groups(1).Value, CultureInfo.CurrentCulture)) & "'")
+            Dim sql As String = Regex.Replace(CommandText, "#([^#]+)#", Function(m) "'" & Sortable(Date.Parse(m.Groups(1).Value, CultureInfo.InvariantCulture)) & "'")
             sql = Regex.Replace(sql, "'([^']*)'", Function(m) "'" & SortableIfDate(m.Groups(1).Value) & "'")
             Return Regex.Replace(sql, "\bCLng\(([^()]*)\)", "CAST($1 AS INTEGER)", RegexOptions.IgnoreCase)
         End Function

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Answers the program's message boxes and input boxes so the tests run unattended: a timer on the
 ''' test's thread ticks inside the dialog's own loop, keeps the dialog's text and closes it with the
-''' next queued answer (OK where none is queued; the text typed for an input box).
+''' next queued answer (OK where none is queued; the text typed for an input box); any other
+''' dialog is cancelled.
 ''' </summary>
 Public Module Dialogs
     Public ReadOnly Told As New List(Of String)
@@ -47,6 +48,11 @@ Public Module Dialogs
                 Next
                 If answers.Count > 0 Then box.Text = CStr(answers.Dequeue())
                 f.DialogResult = DialogResult.OK
+                Exit Sub
+            Else
+                ' Any other dialog of the program: its title is kept and it is cancelled.
+                Told.Add(f.Text)
+                f.DialogResult = DialogResult.Cancel
                 Exit Sub
             End If
         Next

@@ -41,6 +41,20 @@ Public Module TestData
         Return frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase).GetValue(frm)
     End Function
 
+    ''' <summary>Runs SQL on the local database (to set up a case).</summary>
+    Public Sub LocalSql(ByVal sql As String)
+        Dim db As New mainclass
+        db.command.Connection = db.conn
+        db.command.CommandText = sql
+        db.command.ExecuteNonQuery()
+        db.conn.Close()
+    End Sub
+
+    ''' <summary>Raises the control's event as the user's action would (LostFocus, KeyDown).</summary>
+    Public Sub Raise(ByVal target As Control, ByVal handler As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {e})
+    End Sub
+
     ''' <summary>Shows the screen, sets its folder and date, and clicks the button.</summary>
     Public Function RunScreen(ByVal frm As Form, ByVal folder As String, ByVal day As Date, Optional ByVal button As String = "cmdshowdata") As ListView
         frm.Show()
