@@ -114,6 +114,10 @@ Public Class HandleBahvCashPrice
             End Try
             reader.ReadMaster()
         End While
+        If lastUpDate = 0 Then
+            Me.lastDate = "1/1/2005"
+            Exit Sub
+        End If
         Me.lastDate = lastUpDate.ToString.Substring(4, 2) & "/" & lastUpDate.ToString.Substring(6) & "/" & lastUpDate.ToString.Substring(0, 4)
     End Sub
 

@@ -101,7 +101,7 @@ Public Class HandleBahvFO
 
     ''' <summary>
     ''' Sets lastDate to the newest last-date among the folder's master records. A folder that is
-    ''' not a MetaStock directory starts from 1/1/2005.
+    ''' not a MetaStock directory, or holds no dated record, starts from 1/1/2005.
     ''' </summary>
     Public Sub getLastUpdate(ByVal oDir As String)
         Dim lastDate1 As Integer = 0
@@ -134,6 +134,10 @@ Public Class HandleBahvFO
             End Try
             mMasters.ReadMaster()
         End While
+        If lastDate1 = 0 Then
+            lastDate = "1/1/2005"
+            Exit Sub
+        End If
         lastDate = lastDate1.ToString.Substring(4, 2) & "/" & _
                          lastDate1.ToString.Substring(6) & "/" & _
                          lastDate1.ToString.Substring(0, 4)

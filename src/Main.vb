@@ -9,7 +9,10 @@ Module Main
     Public expDate As Date
     Public subsDate As Date
     Public lastLogin As String
-    Public conStrSql As String = "server=203.0.113.10; uid=YOUR_DB_USER; initial catalog=YOUR_DB_NAME; pwd=YOUR_DB_PASSWORD; connect timeout=600 "
+    ''' <summary>
+    ''' The setting conStrSql of the program's config file, or this string where it has none.
+    ''' </summary>
+    Public conStrSql As String = If(System.Configuration.ConfigurationManager.AppSettings("conStrSql"), "server=203.0.113.10; uid=YOUR_DB_USER; initial catalog=YOUR_DB_NAME; pwd=YOUR_DB_PASSWORD; connect timeout=600 ")
     ''' <summary>
     ''' The database file sits beside the executable. The Jet 4.0 provider exists only for 32-bit
     ''' processes.

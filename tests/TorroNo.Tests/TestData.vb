@@ -41,6 +41,19 @@ Public Module TestData
         Return frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase).GetValue(frm)
     End Function
 
+    ''' <summary>Points the program at the SQL Server stand-in that torrono.sh starts.</summary>
+    Public Sub UseServer()
+        conStrSql = "server=127.0.0.1," & If(Environment.GetEnvironmentVariable("TORRONO_SQL_PORT"), "1433") & "; uid=test; initial catalog=torrono; pwd=test; connect timeout=30"
+    End Sub
+
+    ''' <summary>Runs SQL on the server (the vendor's market data and messages, put in by the tests).</summary>
+    Public Sub ServerSql(ByVal sql As String)
+        Using cn As New SqlClient.SqlConnection(conStrSql)
+            cn.Open()
+            Call New SqlClient.SqlCommand(sql, cn).ExecuteNonQuery()
+        End Using
+    End Sub
+
     ''' <summary>Runs SQL on the local database (to set up a case).</summary>
     Public Sub LocalSql(ByVal sql As String)
         Dim db As New mainclass
@@ -52,7 +65,7 @@ Public Module TestData
 
     ''' <summary>Raises the control's event as the user's action would (LostFocus, KeyDown).</summary>
     Public Sub Raise(ByVal target As Control, ByVal handler As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {e})
+        target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {e})
     End Sub
 
     ''' <summary>Shows the screen, sets its folder and date, and clicks the button.</summary>
