@@ -192,6 +192,7 @@ Public Class ServerTests
 
     <Fact>
     Public Sub TheMessageThreadShowsAMessageThatArrivesWhileItRuns()
+        ServerSql("delete from messages")
         ServerSql("insert into messages values (now() - interval '1 hour', 'BEFORE', 'Buy', 10, 12, 9, '')")
         Dim thread As New refMess
         thread.startThread()
