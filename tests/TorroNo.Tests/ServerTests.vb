@@ -271,6 +271,7 @@ Public Class ServerTests
         Assert.Equal(today.ToString("yyyyMMdd") & "=105.00 " & today.ToString("yyyyMMdd") & "=97.00", Closes(lStock, "^NSEI"))
         Assert.Equal(Closes(lStock, "^CNXIT"), Closes(acde, "^CNXIT"))
         Assert.Equal({"100.000", "107.000", "98.000", "97.000", "100.000", "3"}, {main.TextBox2.Text, main.TextBox7.Text, main.TextBox12.Text, main.TextBox17.Text, main.TextBox22.Text, main.TextBox27.Text})
+        Assert.Equal({"97.000", "97.000", "97.000", "97.000", "97.000"}, {main.TextBox16.Text, main.TextBox17.Text, main.TextBox18.Text, main.TextBox19.Text, main.TextBox20.Text})
         Assert.Equal(Color.Red, main.TextBox27.BackColor)
         Assert.Equal(10, main.Label18.ImageIndex)
         Assert.Equal(today.ToString("d-MM-yyyy") & " 10:01", main.Label16.Text)
