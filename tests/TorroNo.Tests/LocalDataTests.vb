@@ -65,6 +65,13 @@ Public Class LocalDataTests
         LocalSql("insert into ShareTable (ShareName) values ('ALPHA')")
     End Sub
 
+    ''' <summary>A new holding of 100 ALPHA at 10 on 10 January, then 50 more at 16 on 20 January.</summary>
+    Private Sub BuyTwice()
+        HouseAndShare()
+        Buy("100", "10", #1/10/2024#, DialogResult.Yes)
+        Buy("50", "16", #1/20/2024#)
+    End Sub
+
     Private Sub Buy(ByVal qty As String, ByVal price As String, ByVal day As Date, ParamArray answers As Object())
         Dim frm As New frmSharesBuy(1)
         frm.Show()
@@ -104,9 +111,7 @@ Public Class LocalDataTests
 
     <Fact>
     Public Sub BuyingANewHoldingThenMoreAveragesThePrice()
-        HouseAndShare()
-        Buy("100", "10", #1/10/2024#, DialogResult.Yes)
-        Buy("50", "16", #1/20/2024#)
+        BuyTwice()
         Assert.Equal("Data Successfully Updated", LastTold)
         Dim frm = Portfolio("Broker")
         Assert.Equal({"All", "Broker"}, Items(frm.cmbbroker.Items))
@@ -120,9 +125,7 @@ Public Class LocalDataTests
 
     <Fact>
     Public Sub ASaleIsCheckedAgainstTheHoldingOnItsDate()
-        HouseAndShare()
-        Buy("100", "10", #1/10/2024#, DialogResult.Yes)
-        Buy("50", "16", #1/20/2024#)
+        BuyTwice()
         Dim frm = Portfolio("Broker")
         Sell("200", #1/25/2024#, frm)
         Assert.Equal("You Have No Share For Sold", LastTold)
@@ -136,9 +139,7 @@ Public Class LocalDataTests
 
     <Fact>
     Public Sub EditingATransactionRecomputesTheHolding()
-        HouseAndShare()
-        Buy("100", "10", #1/10/2024#, DialogResult.Yes)
-        Buy("50", "16", #1/20/2024#)
+        BuyTwice()
         Dim frm = Portfolio("Broker")
         Sell("30", #1/25/2024#, frm)
         frm.cmdrefresh.PerformClick()
@@ -162,9 +163,7 @@ Public Class LocalDataTests
 
     <Fact>
     Public Sub ProfitAndLossAddsRealisedAndPaperProfit()
-        HouseAndShare()
-        Buy("100", "10", #1/10/2024#, DialogResult.Yes)
-        Buy("50", "16", #1/20/2024#)
+        BuyTwice()
         Sell("30", #1/25/2024#, Portfolio("Broker"))
         AddSecurity(folder, "ALPHA", #1/30/2024#, "16 14 15 100")
         Call New HandleBahvCashPrice(New Label).setMetaStockFile(folder)
