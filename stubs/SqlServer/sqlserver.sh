@@ -24,7 +24,7 @@ case "${1:-}" in
       psql -h "$data" -U postgres -q -c "create database torrono" -c "alter database torrono set datestyle = 'ISO, MDY'"
       psql -h "$data" -U postgres -d torrono -q -v ON_ERROR_STOP=1 -f "$here/schema.sql"
     fi
-    dotnet build "$here/SqlServer.vbproj" -v q -nologo > /dev/null
+    dotnet build "$here/SqlServer.vbproj" -v q -nologo
     TORRONO_PG="Host=$data;Username=postgres;Database=torrono" \
       nohup dotnet "$here/bin/Debug/net10.0/SqlServer.dll" "$port" > "$data/server.log" 2>&1 &
     echo $! > "$data/server.pid"
