@@ -7,12 +7,10 @@ Imports System.Threading
 ''' </summary>
 Public Class refMess
     Public th As Thread
-    Public mCancelled As Boolean
     Public mre As New ManualResetEvent(False)
     Public lastDate As Date
 
     Public Sub startThread()
-        mCancelled = False
         mre.Reset()
         ' Messages already on the server when the thread starts are not shown.
         lastDate = getLastDate()
@@ -23,7 +21,6 @@ Public Class refMess
 
     Public Sub stopThread()
         Try
-            mCancelled = True
             mre.Set()
             th.Join()
         Catch ex As Exception
