@@ -312,8 +312,9 @@ cont:
                     End If
                     sec = Nothing
                 Next
-                ' Each symbol's rows are released once written.
+                ' Each symbol's rows are released once written, in date order.
                 mst.mSecurities = Nothing
+                mWriter.SortEx()
                 mWriter.CloseSecurity()
             Next
 
