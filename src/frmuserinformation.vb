@@ -104,6 +104,7 @@ Public Class frmuserinformation
             command.Connection = conn
             command.CommandText = sqlstring.ToString
             command.ExecuteNonQuery()
+            expDate = d
             setRegisterKey(regKey)
             insertdataintosql = True
         Catch ex As Exception

@@ -75,8 +75,10 @@ Public Class ServerTests
         Dim frm = NewRegistration(userId)
         frm.cmdcheckit.PerformClick()
         Assert.Equal("The ID is available, you can use it.", LastTold)
+        Dim before As Date = Now
         frm.cmdcreate.PerformClick()
         Assert.Equal("Your registration is done.", LastTold)
+        Assert.InRange(expDate, before.AddDays(7), Now.AddDays(7))
         Assert.True(logged)
         Assert.Equal(3, subType)
         Assert.Equal(3, ServerValue("select status from userinfo where userid = '" & userId & "'"))
@@ -234,7 +236,7 @@ Public Class ServerTests
         Assert.Equal("20240102=1.50 20240103=1.70 20240104=1.90", Closes(folder, "REL"))
         Assert.Equal("20240103=5.50", Closes(folder, "TCS"))
 
-        ServerSql("insert into bhavfo values ('NIFTYFUT', 'Nifty future', 1, 2, 0.5, 1.5, 100, '2024-01-02')")
+        ServerSql("insert into bhavfo values ('NIFTYFUT', 'Nifty future', 1, 2, 0.5, 1.5, 100, '2024-01-02'), ('NIFTYFUT', 'Nifty future', 1, 2, 0.5, 1.6, 100, '2024-01-03')")
         ServerSql("insert into nseindex values ('^NSEI', 1, 2, 0.5, 1.25, '2024-01-02')")
         Dim fo As String = NewFolder(), index As String = NewFolder()
         Dim foUpdate As New HandleBahvFO(New Label)
@@ -243,7 +245,7 @@ Public Class ServerTests
         Dim indexUpdate As New HandleIndices(New Label)
         indexUpdate.createNewDirectory(index)
         Assert.True(indexUpdate.updateDaily(index))
-        Assert.Equal("20240102=1.50", Closes(fo, "NIFTYFUT"))
+        Assert.Equal("20240102=1.50 20240103=1.60", Closes(fo, "NIFTYFUT"))
         Assert.Equal("20240102=1.25", Closes(index, "^NSEI"))
         Assert.Equal({fo, index}, {getMetaFODirectory(), getMetaIndexDirectory()})
     End Sub
