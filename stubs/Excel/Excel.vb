@@ -38,7 +38,7 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub Save()
             For b As Integer = 0 To mBooks.Count - 1
                 For s As Integer = 0 To mBooks(b).Worksheets.Sheets.Count - 1
-                    Dim file As String = Path.Combine(Path.GetTempPath(), "excel-" & Process.GetCurrentProcess().Id & "-book" & (b + 1) & "-sheet" & (s + 1) & ".csv")
+                    Dim file As String = Path.Combine(Path.GetTempPath(), "excel-" & Process.GetCurrentProcess().Id & "-book" & mBooks(b).Number & "-sheet" & (s + 1) & ".csv")
                     System.IO.File.WriteAllText(file, mBooks(b).Worksheets.Sheets(s).ToCsv())
                     Console.WriteLine(file)
                 Next
@@ -47,6 +47,9 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Workbook
+        Private Shared sCount As Integer
+        ''' <summary>Numbers workbooks across all applications, so no saved sheet overwrites another.</summary>
+        Friend ReadOnly Number As Integer = Threading.Interlocked.Increment(sCount)
         Public ReadOnly Worksheets As New Sheets
     End Class
 

@@ -179,7 +179,7 @@ Public Class LocalDataTests
         ' Realised 30 * (20 - 12) = 240, paper 120 * (15 - 12) = 360.
         Assert.Equal("600.00", frm.txtProfit.Text)
         Assert.Equal("Profit of Rs.", frm.Label9.Text)
-        Dim csv As String = ReportOf(Sub() frm.Button1.PerformClick())
+        Dim csv As String = File.ReadAllText(ReportFile(Sub() frm.Button1.PerformClick()))
         Assert.Contains("Rs. 600.00/-", csv)
         Assert.Contains("ALPHA,,30,20.00,600.00,15.00", csv)
     End Sub

@@ -150,7 +150,15 @@ Public Class ScreenerTests
         AddSecurity(folder, "UPPER", first, "100 95 98 10", "101 100.2 100.5 10")
         Dim frm As New frmGapUPDown
         RunScreen(frm, folder, first.AddDays(1))
-        Dim csv As String = ReportOf(Sub() frm.btnReport.PerformClick())
+        Dim gapFile As String = ReportFile(Sub() frm.btnReport.PerformClick())
+        Dim gainers As New frmTopGainers
+        gainers.Show()
+        gainers.txtvolume.Text = "0"
+        RunScreen(gainers, folder, first.AddDays(1))
+        Dim gainersFile As String = ReportFile(Sub() gainers.cmdclose.PerformClick())
+        Assert.NotEqual(gapFile, gainersFile)
+        Assert.Contains("UPPER,100.500,2.55,10.000", File.ReadAllText(gainersFile))
+        Dim csv As String = File.ReadAllText(gapFile)
         Assert.Contains(frm.Label1.Text, csv)
         Assert.Contains("UPPER,100.500,0.2,10.000,Gap Up", csv)
         Assert.Contains("Reports generated using TorroNo.", csv)

@@ -77,8 +77,8 @@ Public Module TestData
         Return Ctl(frm, "lv")
     End Function
 
-    ''' <summary>Runs the report and returns the text of the sheet the Excel stand-in wrote.</summary>
-    Public Function ReportOf(ByVal report As Action) As String
+    ''' <summary>Runs the report and returns the path of the sheet the Excel stand-in wrote.</summary>
+    Public Function ReportFile(ByVal report As Action) As String
         Dim out As TextWriter = Console.Out
         Dim captured As New StringWriter
         Console.SetOut(captured)
@@ -88,7 +88,7 @@ Public Module TestData
             Console.SetOut(out)
         End Try
         Dim lines As String() = captured.ToString.Split({ControlChars.Lf, ControlChars.Cr}, StringSplitOptions.RemoveEmptyEntries)
-        Return File.ReadAllText(lines(lines.Length - 1))
+        Return lines(lines.Length - 1)
     End Function
 
     ''' <summary>Each row's cells from column 2 on, joined by "|".</summary>
