@@ -59,7 +59,10 @@ Public Class HandleLiveStock
             ' Waits for the loop to exit, which happens after any update in progress finishes.
             ' Calling this before startThread leaves th Nothing, which throws and shows the
             ' message.
-            th.Join()
+            ' Messages are handled while waiting, so an update handed to the main window ends.
+            While Not th.Join(100)
+                Application.DoEvents()
+            End While
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
@@ -191,7 +194,8 @@ Public Class HandleLiveStock
         ' The mark is saved only after both the fetch and the folder writes succeed. A failed
         ' cycle retries from the same mark on the next pass.
         If fetchDaily() Then
-            If createDaily(openDir, openDir1) Then
+            ' The folders are written and the index panel filled on the main window's thread.
+            If mainForm.Invoke(New Func(Of String, String, Boolean)(AddressOf createDaily), openDir, openDir1) Then
                 setLastUpdate(lastDate)
                 Return True
             End If
@@ -297,11 +301,11 @@ Public Class HandleLiveStock
 
         Try
             cmSql.CommandText = sql
-            ' Values are sent as strings in the current culture's short formats. ToShortTimeString
-            ' drops seconds from the mark.
-            cmSql.Parameters.AddWithValue("@lastDate", lastDate.ToShortDateString)
-            cmSql.Parameters.AddWithValue("@lastTime", lastTime.ToShortTimeString)
-            cmSql.Parameters.AddWithValue("@subsDate", subsDate.ToShortDateString)
+            ' The dates are sent as dates, the time as text in the current culture's format. The
+            ' time keeps its seconds, so rows at the mark are not fetched again.
+            cmSql.Parameters.AddWithValue("@lastDate", lastDate.Date)
+            cmSql.Parameters.AddWithValue("@lastTime", lastTime.ToLongTimeString)
+            cmSql.Parameters.AddWithValue("@subsDate", subsDate.Date)
             cmSql.Connection = cnSql
 
             cnSql.Open()
@@ -441,6 +445,9 @@ Public Class HandleLiveStock
                         lastDate = CType(sec.mDate, Date)
                     End If
                 Next
+                ' The rows came newest first, so each security is put in date and time order.
+                myVarWriter.SortEx()
+                myVarWriter1.SortEx()
                 myVarWriter.CloseSecurity()
                 myVarWriter1.CloseSecurity()
             Next
@@ -659,8 +666,8 @@ Public Class HandleLiveStock
     Public Function getDate(ByVal iDate As Integer, ByVal iTime As Integer) As Date
         Dim dDate As Date
         Dim dStr As String
-        ' The yyyyMMdd digits are rearranged to month/day/year text. The conversion at 592 parses
-        ' that text with the current culture.
+        ' The yyyyMMdd digits are rearranged to month/day/year text, which is parsed as such
+        ' whatever the current culture.
         dStr = CType(iDate, String).Substring(4, 2) & "/" & CType(iDate, String).Substring(6, 2) & "/" & CType(iDate, String).Substring(0, 4)
         ' Times before 10:00 have five digits. 93000 gives "9:30:00" and 140509 gives "14:05:09".
         If CType(iTime, String).Length > 5 Then
@@ -668,7 +675,7 @@ Public Class HandleLiveStock
         Else
             dStr &= " " & CType(iTime, String).Substring(0, 1) & ":" & CType(iTime, String).Substring(1, 2) & ":" & CType(iTime, String).Substring(3, 2)
         End If
-        dDate = dStr
+        dDate = Date.Parse(dStr, Globalization.CultureInfo.InvariantCulture)
         Return dDate
     End Function
 

@@ -257,9 +257,10 @@ Public Class ServerTests
         ServerSql("delete from livestock")
         For Each sym As String In {"^NSEBANK", "^NSEI", "^BSESN", "^CRSMID", "^CNXIT"}
             ServerSql("insert into livestock values ('" & sym & "', 100, 90, 95, 92, 0, '" & yesterday & "', '15:20'), ('" & sym & "', 101, 90, 100, 92, 0, '" & yesterday & "', '15:30'), " &
-                      "('" & sym & "', 106, 99, 105, 100, 5, '" & day & "', '10:00:00'), ('" & sym & "', 107, 98, 97, 100, 5, '" & day & "', '10:01:00')")
+                      "('" & sym & "', 106, 99, 105, 100, 5, '" & day & "', '10:00:00'), ('" & sym & "', 107, 98, 97, 100, 5, '" & day & "', '10:01:30')")
         Next
         Dim main As New Form1
+        main.Show()
         Dim lStock As String = NewFolder(), acde As String = NewFolder()
         Dim live As New HandleLiveStock(main)
         live.createNewDirectory(lStock)
@@ -278,7 +279,8 @@ Public Class ServerTests
         Assert.Equal(10, main.Label18.ImageIndex)
         Assert.Equal(today.ToString("d-MM-yyyy") & " 10:01", main.Label16.Text)
         Assert.Equal(today, live.lastDate)
-        Assert.Equal(New TimeSpan(10, 1, 0), live.lastTime.TimeOfDay)
+        Assert.Equal(New TimeSpan(10, 1, 30), live.lastTime.TimeOfDay)
+        DayFirst(Sub() Assert.Equal(#12/15/2026 10:01:30 AM#, live.getDate(20261215, 100130)))
         ServerSql("insert into livestock values ('^NSEI', 111, 99, 110, 100, 5, '" & day & "', '10:02:00')")
         Assert.True(live.updateDaily(lStock, acde), String.Join(" / ", Told))
         Assert.Equal(today.ToString("yyyyMMdd") & "=105.00 " & today.ToString("yyyyMMdd") & "=97.00 " & today.ToString("yyyyMMdd") & "=110.00", Closes(acde, "^NSEI"))

@@ -36,6 +36,17 @@ Public Module TestData
         w.CloseDirectory()
     End Sub
 
+    ''' <summary>Runs the action with a day-first culture (en-GB) on this thread.</summary>
+    Public Sub DayFirst(ByVal action As Action)
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            action()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
     ''' <summary>The form's control (or other member) of that name.</summary>
     Public Function Ctl(ByVal frm As Object, ByVal name As String) As Object
         Return frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase).GetValue(frm)
