@@ -44,16 +44,16 @@ Public Class frmPortfolio
             If Price < 0 Then
                 Exit Sub
             End If
-            MsgBox("Shares sold.")
             If lvtr.SelectedItems.Count > 0 Then
-                If Price > lv.SelectedItems(0).SubItems(2).Text Then
+                If Val(Shares) > Val(lv.SelectedItems(0).SubItems(3).Text) Then
                     MsgBox("You Can't Sold Share Grater Than Existing Share", MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 Dim cShare As String
-                cShare = Val(lvtr.SelectedItems(0).SubItems(2).Text) - Val(Price)
-                lvtr.SelectedItems(0).SubItems(2).Text = cShare
+                cShare = Val(lv.SelectedItems(0).SubItems(3).Text) - Val(Shares)
+                lv.SelectedItems(0).SubItems(3).Text = cShare
             End If
+            MsgBox("Shares sold.")
         Catch ex As Exception
         End Try
 
@@ -222,6 +222,7 @@ Public Class frmPortfolio
     Function updatedata()
         Dim str As String
         If lvtr.SelectedItems.Count > 0 Then
+            str = lvtr.SelectedItems(0).Index
             Dim ind As String = lvtr.Items(CInt(str)).Index.ToString
             lvtr.Items(CInt(str)).SubItems(3).Text = txtprice.Text
             Dim a As Double
@@ -261,7 +262,7 @@ Public Class frmPortfolio
     ''' Save runs in a fixed order. validationoftrans must pass first because it also leaves the new
     ''' holding in totalshare. gettransactiondata copies the edited values into the row,
     ''' updatetransdata writes that row to the database, and updatesharedata then recalculates the
-    ''' average from the stored rows. Running updatesharedata before updatetransdata would price the
+    ''' average from the stored rows, only when that write succeeded. Running updatesharedata before updatetransdata would price the
     ''' share from the old values.
     ''' </summary>
     Private Sub cmdsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdsave.Click
@@ -273,8 +274,7 @@ Public Class frmPortfolio
             Exit Sub
         Else
             gettransactiondata()
-            updatetransdata()
-            updatesharedata()
+            If updatetransdata() Then updatesharedata()
             getlistportfoliodata()
             clear()
         End If
@@ -474,8 +474,10 @@ Public Class frmPortfolio
             objmain.command.Connection = objmain.conn
             objmain.command.CommandText = commandstring.ToString
             reader = objmain.command.ExecuteReader
+            ' A share with no bought quantity is priced 0, not at an earlier share's price.
+            totalprice = 0
             Do While reader.Read
-                totalprice = reader.Item(0) / reader.Item(1)
+                If Not IsDBNull(reader.Item(1)) AndAlso reader.Item(1) <> 0 Then totalprice = reader.Item(0) / reader.Item(1)
             Loop
 
         Catch ex As Exception
@@ -642,7 +644,7 @@ Public Class frmPortfolio
         Dim count As Integer
         Try
             commandstring = " select transacdate,transacshare,price,transacqty,transacid  FROM transactions where shareId = " & _
-                            lv.SelectedItems(0).SubItems(6).Text & " and  BHId = " & bHouseId & " "
+                            lv.SelectedItems(0).SubItems(6).Text & " and  BHId = " & bHouseId & " order by transacdate, transacid "
             objmain.command.Connection = objmain.conn
             objmain.command.CommandText = commandstring.ToString
             reader = objmain.command.ExecuteReader
@@ -689,6 +691,7 @@ Public Class frmPortfolio
         End Try
 
         If Not reader Is Nothing Then reader.Close()
+        getcolor()
 
     End Sub
 

@@ -183,8 +183,8 @@ Partial Public Class frmSharesBuy
         toopTip.SetToolTip(txtdivident, "Enter Divident")
         toopTip.SetToolTip(cmdbuy, "Click Here For Buy Share")
         toopTip.SetToolTip(cmdcancel, "Click Here For Cancel Of Buy Share")
-        ' None keeps the dialog open. The update path later sets OK, which closes a modal dialog
-        ' and reports success to the caller.
+        ' None keeps the dialog open. The update path later sets OK on success or Cancel on
+        ' failure, either of which closes a modal dialog and tells the caller which.
         Me.DialogResult = DialogResult.None
         getcombosharename()
     End Sub
@@ -241,6 +241,8 @@ Partial Public Class frmSharesBuy
 
     Private Sub cmbsharename_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbsharename.SelectedIndexChanged
         getdata()
+        ' A quantity typed before the share was chosen is added to the new share's holding.
+        If txtbuyshare.Text <> "" Then txtbuyshare_LostFocus(sender, e)
     End Sub
 
     Private Sub cmdbuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdbuy.Click
@@ -253,11 +255,12 @@ Partial Public Class frmSharesBuy
             ' The purchase row must be written before updatesharedata runs, because that method
             ' computes the average price from the transactions table and the average should
             ' include this buy.
-            If transacdata() = True Then
-                updatesharedata()
+            If transacdata() = True AndAlso updatesharedata() Then
                 MsgBox("Data Successfully Updated", vbInformation)
+                Me.DialogResult = DialogResult.OK
+            Else
+                Me.DialogResult = DialogResult.Cancel
             End If
-            Me.DialogResult = DialogResult.OK
         Else
             Dim result As MsgBoxResult
             ' DefaultButton2 makes No the default, so pressing Enter does not insert a new
@@ -266,9 +269,9 @@ Partial Public Class frmSharesBuy
             If result = MsgBoxResult.Yes Then
                 ' The new holding takes its quantity from txtnoofshares, which LostFocus sets to 0
                 ' plus the amount bought, and its price from txtprice.
-                insertsharedata()
-                inserttransactio()
-                MsgBox("Data Sucessfully Saved", vbInformation)
+                If insertsharedata() AndAlso inserttransactio() Then
+                    MsgBox("Data Sucessfully Saved", vbInformation)
+                End If
 
             Else
                 Exit Sub

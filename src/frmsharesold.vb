@@ -32,11 +32,12 @@ Public Class frmsharesold
             Exit Sub
         End If
         objmain.command.Connection = objmain.conn
-        ' The holding is written from the recomputed total share before the sale row is inserted.
-        updateshare()
-        insertintotransaction()
-        MsgBox("You Are Successfully Sold Share", MsgBoxStyle.Information)
-        Me.Close()
+        ' The sale row is inserted first, and the holding is written from the recomputed total
+        ' share only when that succeeded.
+        If insertintotransaction() AndAlso updateshare() Then
+            MsgBox("You Are Successfully Sold Share", MsgBoxStyle.Information)
+            Me.Close()
+        End If
     End Sub
     Public Function updateshare() As Boolean
         Try
@@ -58,9 +59,10 @@ Public Class frmsharesold
             Dim totalBuy As Integer
             Dim newdr As OleDb.OleDbDataReader
             ' Rows with transacShare '1' are buys and rows with '0' are sells, matching the '0'
-            ' written by insertintotransaction. The date test is inclusive of the chosen day.
+            ' written by insertintotransaction. The date test is inclusive of the chosen day, whose
+            ' literal is month first whatever the current culture.
             Dim str As String = "select sum(Transacqty) from transactions where shareId = " & shareid & " and " & _
-                                "BHId = " & bHouseId & " and transacShare = '1' and transacDate <= #" & dtp.Value.ToShortDateString & "# "
+                                "BHId = " & bHouseId & " and transacShare = '1' and transacDate <= #" & dtp.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "# "
             objmain.command.Connection = objmain.conn
             objmain.command.CommandText = str.ToString
             newdr = objmain.command.ExecuteReader
@@ -76,7 +78,7 @@ Public Class frmsharesold
             newdr.Close()
             Dim totalSold As Integer
             str = "select sum(Transacqty) from transactions where shareId = " & shareid & " and " & _
-                                "BHId = " & bHouseId & " and transacShare = '0' and transacDate <= #" & dtp.Value.ToShortDateString & "# "
+                                "BHId = " & bHouseId & " and transacShare = '0' and transacDate <= #" & dtp.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "# "
             objmain.command.Connection = objmain.conn
             objmain.command.CommandText = str.ToString
             newdr = objmain.command.ExecuteReader
@@ -119,8 +121,10 @@ Public Class frmsharesold
             objmain.command.Parameters.AddWithValue("?", txtshareprice.Text)
             objmain.command.Parameters.AddWithValue("?", txtnoofshairsold.Text)
             objmain.command.ExecuteNonQuery()
+            Return True
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Information)
+            Return False
         Finally
             objmain.command.Parameters.Clear()
         End Try

@@ -75,9 +75,9 @@ Public Class LocalDataTests
     Private Sub Buy(ByVal qty As String, ByVal price As String, ByVal day As Date, ParamArray answers As Object())
         Dim frm As New frmSharesBuy(1)
         frm.Show()
-        frm.cmbsharename.SelectedItem = "ALPHA"
         frm.txtbuyshare.Text = qty
         Raise(frm.txtbuyshare, "OnLostFocus", EventArgs.Empty)
+        frm.cmbsharename.SelectedItem = "ALPHA"
         frm.txtprice.Text = price
         frm.txtdivident.Text = "0"
         frm.dtp.Value = day
@@ -119,6 +119,7 @@ Public Class LocalDataTests
         frm.lv.Items(0).Selected = True
         Assert.Equal("2024-01-10", frm.lvtr.Items(0).SubItems(1).Text)
         Assert.Equal({"Bought|10|100", "Bought|16|50"}, Rows(frm.lvtr).Select(Function(r) r.Substring(0, r.LastIndexOf("|"))))
+        Assert.Equal(Color.SkyBlue, frm.lvtr.Items(0).BackColor)
         Dim all = Portfolio("All")
         Assert.Equal("Broker", all.lv.Items(0).SubItems(1).Text)
     End Sub
@@ -130,6 +131,8 @@ Public Class LocalDataTests
         Sell("200", #1/25/2024#, frm)
         Assert.Equal("You Have No Share For Sold", LastTold)
         Sell("120", #1/15/2024#, frm)
+        Assert.Equal("You cannot sell that much of shares.", LastTold)
+        DayFirst(Sub() Sell("120", #1/12/2024#, frm))
         Assert.Equal("You cannot sell that much of shares.", LastTold)
         Sell("30", #1/25/2024#, frm)
         Assert.Equal("You Are Successfully Sold Share", LastTold)
