@@ -35,7 +35,7 @@ Public Class clsReport
             ' down relies on this.
             head_row = i
             oSheet.Cells(i, 1) = head
-            oSheet.Cells(i, 1).Font.Name = "Ariel"
+            oSheet.Cells(i, 1).Font.Name = "Arial"
             oSheet.Cells(i, 1).Font.Bold = True
             oSheet.Cells(i, 1).Font.Size = 20
             oSheet.Cells(i, 1).HorizontalAlignment = -4108
@@ -46,7 +46,7 @@ Public Class clsReport
         If sHead <> "" Then
             sHead_row = i
             oSheet.Cells(i, 1) = sHead
-            oSheet.Cells(i, 1).Font.Name = "Ariel"
+            oSheet.Cells(i, 1).Font.Name = "Arial"
             oSheet.Cells(i, 1).Font.Bold = True
             oSheet.Cells(i, 1).Font.Size = 15
             i += 2
@@ -58,7 +58,7 @@ Public Class clsReport
             ' Divide is evaluated before Mod, giving about 7 pixels per width unit. For example,
             ' 140 pixels gives 20, and Mod keeps the result below 256.
             oSheet.Cells(i, j).ColumnWidth = lv.Columns(j - 1).Width / 7 Mod 256
-            oSheet.Cells(i, j).Font.Name = "Ariel"
+            oSheet.Cells(i, j).Font.Name = "Arial"
             oSheet.Cells(i, j).Font.Bold = True
             oSheet.Cells(i, j).Font.Size = 12
         Next
@@ -70,7 +70,7 @@ Public Class clsReport
             ' trailing cells empty.
             For j = 1 To lvi.SubItems.Count
                 oSheet.Cells(i, j) = lvi.SubItems(j - 1).Text
-                oSheet.Cells(i, j).Font.Name = "Ariel"
+                oSheet.Cells(i, j).Font.Name = "Arial"
                 oSheet.Cells(i, j).Font.Size = 12
             Next
             i += 1
@@ -82,7 +82,7 @@ Public Class clsReport
             i += 2
             foot_row = i
             oSheet.Cells(i, 1) = foot
-            oSheet.Cells(i, 1).Font.Name = "Ariel"
+            oSheet.Cells(i, 1).Font.Name = "Arial"
             oSheet.Cells(i, 1).Font.Bold = True
             oSheet.Cells(i, 1).Font.Italic = True
             oSheet.Cells(i, 1).Font.Size = 12

@@ -13,8 +13,8 @@ Public Class clsalogorithm
         If lv.Items.Count < 2 Then
 
         Else ' check numeric or string
-            ' The type is chosen from the first row only, so with numeric sorting every value must
-            ' convert with CDbl.
+            ' The type is chosen from the first row only; compareNumeric compares a pair as text
+            ' where either value is not a number.
             If IsNumeric(lv.Items(0).SubItems(col).Text) Then
                 sortData(AddressOf compareNumeric, lv, col)
             Else
@@ -52,6 +52,7 @@ Public Class clsalogorithm
 
     Public Function compareNumeric(ByVal a As Object, ByVal b As Object) As Boolean
         ' Equal values return False.
+        If Not (IsNumeric(a) AndAlso IsNumeric(b)) Then Return compareString(a, b)
         If CDbl(a) > CDbl(b) Then
             Return True
         Else

@@ -31,6 +31,7 @@ Public Class frmAverageVolumeofTenDays
     Private Sub cmdshowdata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdshowdata.Click
         If Not isValid() Then Exit Sub
         Label6.Text = "Ten Days Average Volume Before Date " & dtp.Value.ToShortDateString()
+        lv.Items.Clear()
         showData()
         If lv.Items.Count < 1 Then
             MsgBox("DATA for this Date is not available/updated, please choose another Date in the LAST TRADED date option.", MsgBoxStyle.Information)
@@ -103,10 +104,10 @@ Public Class frmAverageVolumeofTenDays
             ' next one.
             reader.ReadMaster()
             While reader.iMaRecordsLeft > 0
-                reader.OpenSecurityByName(reader.sMaSecName)
                 ' A failure for one security only drops it from the list. Finally still closes it
                 ' so the next one can be opened.
                 Try
+                    reader.OpenSecurityByName(reader.sMaSecName)
                     reader = seekByDate(dtp.Value.ToString("yyyyMMdd"), reader)
                     reader.ReadDay()
                     conPrice = reader.dSeVolume

@@ -92,8 +92,8 @@ Public Class frmGapUPDown
             reader.OpenDirectory(txtchoosedirectery.Text)
             reader.ReadMaster()
             While reader.iMaRecordsLeft > 0
-                reader.OpenSecurityByName(reader.sMaSecName)
                 Try
+                    reader.OpenSecurityByName(reader.sMaSecName)
                     ' The date is passed as yyyyMMdd, and the returned reader replaces the current
                     ' one.
                     reader = seekByDate(dtp.Value.ToString("yyyyMMdd"), reader)

@@ -635,7 +635,7 @@ Public Class frmPL
         If head <> "" Then
             fTitleRow = r
             oSheet.Cells(r, 1) = head
-            oSheet.Cells(r, 1).Font.Name = "Ariel"
+            oSheet.Cells(r, 1).Font.Name = "Arial"
             oSheet.Cells(r, 1).Font.Bold = True
             oSheet.Cells(r, 1).Font.Size = 20
             ' The title is merged across as many cells as the list has columns.
@@ -649,7 +649,7 @@ Public Class frmPL
         If sHead <> "" Then
             fTitle = r
             oSheet.Cells(r, 1) = sHead
-            oSheet.Cells(r, 1).Font.Name = "Ariel"
+            oSheet.Cells(r, 1).Font.Name = "Arial"
             oSheet.Cells(r, 1).Font.Bold = True
             oSheet.Cells(r, 1).Font.Size = 15
 
@@ -661,7 +661,7 @@ Public Class frmPL
             ' Converts list pixel width to Excel character width. For example, 140 / 7 = 20. Mod
             ' 256 keeps the value below 256, since Excel column widths cannot exceed 255.
             oSheet.Cells(r, c).ColumnWidth = lv.Columns(c - 1).Width / 7 Mod 256
-            oSheet.Cells(r, c).Font.Name = "Ariel"
+            oSheet.Cells(r, c).Font.Name = "Arial"
             oSheet.Cells(r, c).Font.Bold = True
             oSheet.Cells(r, c).Font.Size = 12
 
@@ -672,7 +672,7 @@ Public Class frmPL
             For c = 1 To curItem.SubItems.Count
 
                 oSheet.Cells(r, c) = curItem.SubItems(c - 1).Text
-                oSheet.Cells(r, c).Font.Name = "Ariel"
+                oSheet.Cells(r, c).Font.Name = "Arial"
                 oSheet.Cells(r, c).Font.Size = 12
             Next
             r = r + 1
@@ -681,11 +681,11 @@ Public Class frmPL
         ' The total label goes in the second-to-last column and the amount in the last. This needs
         ' at least two columns.
         oSheet.Cells(r, colCount - 1) = Label9.Text
-        oSheet.Cells(r, colCount - 1).Font.Name = "Ariel"
+        oSheet.Cells(r, colCount - 1).Font.Name = "Arial"
         oSheet.Cells(r, colCount - 1).Font.Bold = True
         oSheet.Cells(r, colCount - 1).Font.Size = 12
         oSheet.Cells(r, colCount) = "Rs. " & txtProfit.Text & "/-"
-        oSheet.Cells(r, colCount).Font.Name = "Ariel"
+        oSheet.Cells(r, colCount).Font.Name = "Arial"
         oSheet.Cells(r, colCount).Font.Bold = True
         oSheet.Cells(r, colCount).Font.Size = 12
 
@@ -693,7 +693,7 @@ Public Class frmPL
             r = r + 2
             foot1 = r
             oSheet.Cells(r, 1) = foot
-            oSheet.Cells(r, 1).Font.Name = "Ariel"
+            oSheet.Cells(r, 1).Font.Name = "Arial"
             oSheet.Cells(r, 1).Font.Bold = True
             oSheet.Cells(r, 1).Font.Italic = True
             oSheet.Cells(r, 1).Font.Size = 12

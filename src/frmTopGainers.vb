@@ -35,7 +35,6 @@ Public Class frmTopGainers
         Label6.Text = " Volume " & txtvolume.Text
         showData()
 
-        ' An empty list also results from bad volume text, not only from missing data.
         If lv.Items.Count < 1 Then
             MsgBox("DATA for this Date is not available/updated, please choose another Date in the LAST TRADED date option.", MsgBoxStyle.Information + MsgBoxStyle.ApplicationModal)
 
@@ -76,7 +75,7 @@ Public Class frmTopGainers
             MsgBox("Future date cannot be selected.", MsgBoxStyle.Information + MsgBoxStyle.ApplicationModal)
             dtp.Focus()
             Return False
-        ElseIf (Trim(txtvolume.Text)) = "" Then
+        ElseIf (Trim(txtvolume.Text)) = "" OrElse Not IsNumeric(txtvolume.Text) Then
             MsgBox("Please specify volume.", MsgBoxStyle.Information + MsgBoxStyle.ApplicationModal)
             txtvolume.Text = ""
             txtvolume.Focus()
@@ -104,18 +103,16 @@ Public Class frmTopGainers
 
             reader.ReadMaster()
             While reader.iMaRecordsLeft > 0
-                reader.OpenSecurityByName(reader.sMaSecName)
                 ' Any failure for one security skips it silently and the loop moves on.
                 Try
+                    reader.OpenSecurityByName(reader.sMaSecName)
                     ' The date is passed as a yyyyMMdd integer.
                     reader = seekByDate(CInt(dtp.Value.ToString("yyyyMMdd")), reader)
                     reader.ReadDay()
 
                     volTdy = reader.dSeVolume
                     closeP = reader.dSeClose
-                    ' CInt runs for every security, so non-numeric volume text throws here, every
-                    ' security is skipped, and the list stays empty.
-                    If volTdy >= CInt(txtvolume.Text) Then
+                    If volTdy >= CDbl(txtvolume.Text) Then
                         ' The previous close is taken from the record read after stepping back two
                         ' positions from the chosen day.
                         reader.Seek(-2)

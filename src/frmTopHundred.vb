@@ -32,8 +32,7 @@ Public Class frmTopHundred
     Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
 
         Dim fdbWhatDirectory As New FolderBrowserDialog
-        fdbWhatDirectory.ShowDialog()
-        txtchoosedirectery.Text = fdbWhatDirectory.SelectedPath
+        If fdbWhatDirectory.ShowDialog() = DialogResult.OK Then txtchoosedirectery.Text = fdbWhatDirectory.SelectedPath
 
     End Sub
     ''' <summary>
@@ -57,7 +56,7 @@ Public Class frmTopHundred
         Dim reader As MLReader = New MLReaderClass
         reader.OpenDirectory(txtchoosedirectery.Text)
 
-        lv.Clear()
+        lv.Items.Clear()
         ' Shows one message box per day record, so the user must dismiss each one.
         Do While reader.iSeRecordsLeft > 0
             reader.ReadDay()
@@ -79,8 +78,8 @@ Public Class frmTopHundred
             reader.OpenDirectory(txtchoosedirectery.Text)
             reader.ReadMaster()
             While reader.iMaRecordsLeft > 0
-                reader.OpenSecurityByName(reader.sMaSecName)
                 Try
+                    reader.OpenSecurityByName(reader.sMaSecName)
                     reader = seekByDate(dtp.Value.ToString("yyyyMMdd"), reader)
                     reader.ReadDay()
                     tempSecurity = New metSecurity
@@ -113,7 +112,7 @@ Public Class frmTopHundred
         Dim i As Integer 'ctr var
         Dim j As Integer = 0 'ctr var 2
         Dim tempName As String 'variable storing highvolume stockname
-        Dim index As Integer 'index for inserting into arraylist
+        Dim index As Integer = lv.Items.Count 'index for inserting into arraylist
 
         Dim tempSecurity As metSecurity
 
@@ -124,7 +123,8 @@ Public Class frmTopHundred
 
         ' Starting at row 100, keeps extending the cut while volumes (column 4) match the row
         ' above, so ties at the 100th place stay in. This compares neighbouring rows, so it only
-        ' groups ties when the list is ordered by volume.
+        ' groups ties when the list is ordered by volume. When every row from 100 on ties, index
+        ' stays at the count and nothing is cut.
         For i = 100 To lv.Items.Count - 1
 
             If CInt(lv.Items(i - 1).SubItems(4).Text) <> CInt(lv.Items(i).SubItems(4).Text) Then
@@ -183,9 +183,9 @@ Public Class frmTopHundred
         Dim temp As String
         For Each o In hsTable.Values
             tempSecurity = o
-            ' A min of zero means nothing has been taken yet, so the first entry seeds it. The
-            ' result is Nothing for an empty table.
-            If min = 0 Then
+            ' No name taken yet means the first entry seeds it. The result is Nothing for an
+            ' empty table.
+            If temp Is Nothing Then
                 min = tempSecurity.stVol
                 temp = tempSecurity.stName
             End If

@@ -37,6 +37,7 @@ Public Class frmVolBreakout
         ' -------------------------------------------------------------------  
         If isValid() = False Then Exit Sub
         Label6.Text = "Stocks with Volume Breakout on " + dtp.Value.ToShortDateString()
+        lv.Items.Clear()
         showData()
         ' An empty list means no row was added, either because no share passed either test or
         ' because the date had no data.
@@ -59,6 +60,7 @@ Public Class frmVolBreakout
         If (fb.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             txtchoosedirectery.Text = fb.SelectedPath
         End If
+        fb.Dispose()
     End Sub
 
     Private Sub cmdclear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdclear.Click
@@ -126,7 +128,7 @@ Public Class frmVolBreakout
 
     ''' <summary>
     ''' Scans every security in the chosen folder and adds one row for each breakout. Rows are
-    ''' appended after any already in the list; only Clear empties it.
+    ''' appended after any already in the list, which the show button and Clear empty first.
     ''' </summary>
     Public Sub showData()
         ' -------------------------------------------------------------------
@@ -145,8 +147,8 @@ Public Class frmVolBreakout
             reader.OpenDirectory(txtchoosedirectery.Text)
             reader.ReadMaster()
             While reader.iMaRecordsLeft > 0
-                reader.OpenSecurityByName(reader.sMaSecName)
                 Try
+                    reader.OpenSecurityByName(reader.sMaSecName)
                     ' The picked date goes in as an eight-digit year-month-day number. Any failure
                     ' here or below skips only this security and the scan moves on.
                     reader = seekByDate(CInt(dtp.Value.ToString("yyyyMMdd")), reader)

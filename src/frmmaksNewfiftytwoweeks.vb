@@ -27,8 +27,8 @@ Public Class frmmaksNewfiftytwoweeks
     End Sub
     Private Sub cmdShowdata_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdshowdata.Click
         If Not isValid() Then Exit Sub
+        lv.Items.Clear()
         showData()
-        ' Rows left from an earlier run also count here, because lv is not cleared first.
         If lv.Items.Count < 1 Then
             MsgBox("DATA for this Date is not available/updated, please choose another Date in the LAST TRADED date option.", MsgBoxStyle.Information)
         Else
@@ -60,10 +60,10 @@ Public Class frmmaksNewfiftytwoweeks
             reader.OpenDirectory(txtchoosedirectery.Text)
             reader.ReadMaster()
             While reader.iMaRecordsLeft > 0
-                reader.OpenSecurityByName(reader.sMaSecName)
                 ' Any failure on one security drops only that stock. CloseSecurity still runs, and
                 ' ReadMaster below moves on to the next record.
                 Try
+                    reader.OpenSecurityByName(reader.sMaSecName)
                     ' seekByDate returns the reader to keep using, so it is reassigned here.
                     reader = seekByDate(CInt(dtp.Value.ToString("yyyyMMdd")), reader)
                     reader.ReadDay()
@@ -101,8 +101,7 @@ Public Class frmmaksNewfiftytwoweeks
                     End While
                     ' now compare high & low to past52weeksHigh & past52weeksLow
                     If high > past52weeksHigh Then
-                        ' Rows are appended after any rows already in lv, which showData never
-                        ' clears, so serial numbers continue from the list's current count.
+                        ' Serial numbers continue from the list's current count.
                         stockCount = lv.Items.Count
                         lv.Items.Add(CStr(stockCount + 1))
                         ' The subitem order must match the columns: Date, Stock Name, Closing

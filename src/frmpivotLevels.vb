@@ -136,10 +136,10 @@ Public Class frmpivotLevels
 
             For i = 0 To lb1.Items.Count - 1
 
-                objMeta.OpenSecurityByName(lb1.Items(i))
                 ' Any failure for one stock skips its row and moves on to the next stock. The
                 ' Finally closes each security before the next one is opened.
                 Try
+                    objMeta.OpenSecurityByName(lb1.Items(i))
                     ' The picked date becomes an eight-digit integer, year*10000 + month*100 +
                     ' day. objMeta is replaced by whatever seekByDate returns, so the reads and
                     ' the closes below act on that object.

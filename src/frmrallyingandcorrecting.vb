@@ -87,10 +87,10 @@ Public Class frmrallyingandcorrecting
             ' The loop runs until no master records are left, so ReadMaster must come once before
             ' it and at the end of each pass.
             While reader.iMaRecordsLeft > 0
-                reader.OpenSecurityByName(reader.sMaSecName)
                 ' If one security throws, no row is added for it and the loop goes on to the next
                 ' master record.
                 Try
+                    reader.OpenSecurityByName(reader.sMaSecName)
 
                     ' The date is passed as a yyyyMMdd string, and the returned reader replaces
                     ' the current one.

@@ -114,8 +114,8 @@ Public Class frmStockRallied
             Dim staL, [enD] As Boolean
 
             While reader.iMaRecordsLeft > 0
-                reader.OpenSecurityByName(reader.sMaSecName)
                 Try
+                    reader.OpenSecurityByName(reader.sMaSecName)
                     staL = False : [enD] = False
                     st = stDate
                     en = endDate

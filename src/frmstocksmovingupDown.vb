@@ -92,11 +92,10 @@ Public Class frmstocksmovingupDown
 
             Do While reader.iMaRecordsLeft > 0
 
-                reader.OpenSecurityByName(reader.sMaSecName)
-
                 ' Any error for one security skips only that stock. Finally still closes it so
                 ' that the next OpenSecurityByName starts clean.
                 Try
+                    reader.OpenSecurityByName(reader.sMaSecName)
                     reader = seekByDate(Me.dtp.Value.ToString("yyyyMMdd"), reader)    ' seek to the startdate
                     reader.ReadDay()  ' current date
 

@@ -150,9 +150,14 @@ Namespace METALIBLib
             Dim rec As MLMasterRecord = mMaster(mMasterPos)
             sMaSecName = rec.Name
             mMaLastDate = 0
-            For Each r As MLRecord In ReadRecords(rec)
-                If r.iDate > mMaLastDate Then mMaLastDate = r.iDate
-            Next
+            ' The library keeps the last date in the master record, so a damaged data file shows
+            ' only when the security is opened.
+            Try
+                For Each r As MLRecord In ReadRecords(rec)
+                    If r.iDate > mMaLastDate Then mMaLastDate = r.iDate
+                Next
+            Catch ex As FormatException
+            End Try
         End Sub
 
         Public Sub OpenSecurityByName(ByVal name As String)

@@ -19,12 +19,19 @@ Public Class ScreenerTests
     Public Sub EveryScreenerRefusesAnEmptyFolderAndAFutureDate()
         Dim screens As Form() = {New frmAverageVolumeofTenDays, New frmGapUPDown, New frmTopGainers, New frmTopHundred, New frmVolBreakout,
                                  New frmmaksNewfiftytwoweeks, New frmpivotLevels, New frmrallyingandcorrecting, New frmStockRallied, New frmstocksmovingupDown}
+        ' A security whose data file is damaged is skipped, and the scan goes on without an error.
+        Dim broken As String = NewFolder()
+        AddSecurity(broken, "BROKEN", first, "10 9 9.5 100")
+        File.WriteAllText(Path.Combine(broken, "F1.txt"), "damaged")
         For Each frm As Form In screens
             Dim button As String = If(TypeOf frm Is frmpivotLevels, "cmdShow", "cmdshowdata")
             RunScreen(frm, "", first, button)
             Assert.Equal("Please specify MetaStock data directory.", LastTold)
             RunScreen(frm, folder, Now.AddDays(1), button)
             Assert.Equal("Future date cannot be selected.", LastTold)
+            Told.Clear()
+            RunScreen(frm, broken, first, button)
+            Assert.Single(Told)
             frm.Close()
         Next
     End Sub
@@ -57,6 +64,9 @@ Public Class ScreenerTests
         AddSecurity(folder, "SMALL", first, "100 90 100 900", "112 100 110 500")
         Dim frm As New frmTopGainers
         frm.Show()
+        frm.txtvolume.Text = "1000x"
+        RunScreen(frm, folder, first.AddDays(1))
+        Assert.Equal("Please specify volume.", LastTold)
         frm.txtvolume.Text = "1000"
         Dim lv = RunScreen(frm, folder, first.AddDays(1))
         Assert.Equal({"BIG|110.000|10.00|1500.000"}, Rows(lv))
@@ -73,6 +83,11 @@ Public Class ScreenerTests
         Assert.Equal("101", lv.Items(0).Text)
         Assert.Equal("S001|9.5|9999", Rows(lv)(0))
         Assert.Equal("500", lv.Items(100).SubItems(4).Text)
+        Dim tied As String = NewFolder()
+        For i As Integer = 1 To 101
+            AddSecurity(tied, "S" & i.ToString("000"), first, "10 9 9.5 " & If(i < 100, 10000 - i, 500))
+        Next
+        Assert.Equal(101, RunScreen(New frmTopHundred, tied, first).Items.Count)
     End Sub
 
     <Fact>

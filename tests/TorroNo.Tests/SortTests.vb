@@ -33,6 +33,9 @@ Public Class SortTests
         Assert.Equal("c b a", Column(lv))
         algoSort.sort(lv, 1)
         Assert.Equal("a b c", Column(lv))
+        Dim mixed = MakeList("5", "x", "10")
+        algoSort.sort(mixed, 1)
+        Assert.Equal("x 10 5", Column(mixed))
     End Sub
 
     <Fact>
