@@ -114,6 +114,7 @@ Public Class HandleBahvCashPrice
             End Try
             reader.ReadMaster()
         End While
+        reader.CloseDirectory()
         If lastUpDate = 0 Then
             Me.lastDate = "1/1/2005"
             Exit Sub

@@ -134,6 +134,7 @@ Public Class HandleBahvFO
             End Try
             mMasters.ReadMaster()
         End While
+        mMasters.CloseDirectory()
         If lastDate1 = 0 Then
             lastDate = "1/1/2005"
             Exit Sub

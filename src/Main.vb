@@ -259,6 +259,7 @@ Module Main
         Dim regKey As RegistryKey
         regKey = Registry.LocalMachine.CreateSubKey("Software\\{acd043-07a7fd-87f0f0-o11bf9}")
         regKey.SetValue("LastUser", rKey)
+        regKey.Close()
     End Sub
 
     Public Function getLastUserKey() As String
@@ -266,6 +267,7 @@ Module Main
         Dim temp As String
         regKey = Registry.LocalMachine.CreateSubKey("Software\\{acd043-07a7fd-87f0f0-o11bf9}")
         temp = CType(regKey.GetValue("LastUser", ""), String)
+        regKey.Close()
         Return temp
     End Function
 

@@ -37,10 +37,9 @@ Public Class frmBroker
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         If isValid() = False Then Exit Sub
-        ' VB reads this as (SelectedItem = Text) = False, so the duplicate check runs only when
-        ' the name was changed. An unchanged name would otherwise match its own row and be
-        ' rejected.
-        If lstBH.SelectedItem = txtName.Text = False Then
+        ' The duplicate check runs only when the name was changed other than in its case. An
+        ' unchanged name would otherwise match its own row and be rejected.
+        If StrComp(lstBH.SelectedItem, txtName.Text, CompareMethod.Text) <> 0 Then
             If isDuplicate() = True Then
                 Exit Sub
             End If

@@ -461,8 +461,10 @@ Public Class frmlogin
             ' Error condition detected... display error message to the user, 
             ' set function return value to false, and exit function. 
             MsgBox(Ex.Message, MsgBoxStyle.Information)
+        Finally
+            sqlConnect.Dispose()
+            If Not (sqlDatareder Is Nothing) Then sqlDatareder.Close()
         End Try
-        If Not (sqlDatareder Is Nothing) Then sqlDatareder.Close()
 
     End Function
 

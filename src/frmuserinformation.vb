@@ -110,6 +110,8 @@ Public Class frmuserinformation
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Information)
             insertdataintosql = False
+        Finally
+            conn.Close()
         End Try
     End Function
 
@@ -157,7 +159,8 @@ Public Class frmuserinformation
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Information)
-
+            ' An ID that could not be checked is not offered as free.
+            checkduplicateuserid = True
         Finally
             objsqlconnection.Dispose()
             If Not objdatareader Is Nothing Then objdatareader.Close()

@@ -124,6 +124,7 @@ Public Class HandleIndices
             ' never drops.
             reader.ReadMaster()
         End While
+        reader.CloseDirectory()
         If refNo = 0 Then
             lastDate = "1/1/2005"
             Exit Sub
