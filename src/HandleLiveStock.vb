@@ -301,11 +301,11 @@ Public Class HandleLiveStock
 
         Try
             cmSql.CommandText = sql
-            ' The dates are sent as dates, the time as text in the current culture's format. The
-            ' time keeps its seconds, so rows at the mark are not fetched again.
-            cmSql.Parameters.AddWithValue("@lastDate", lastDate.Date)
+            ' Values are sent as strings in the current culture's formats. The time keeps its
+            ' seconds, so rows at the mark are not fetched again.
+            cmSql.Parameters.AddWithValue("@lastDate", lastDate.ToShortDateString)
             cmSql.Parameters.AddWithValue("@lastTime", lastTime.ToLongTimeString)
-            cmSql.Parameters.AddWithValue("@subsDate", subsDate.Date)
+            cmSql.Parameters.AddWithValue("@subsDate", subsDate.ToShortDateString)
             cmSql.Connection = cnSql
 
             cnSql.Open()
