@@ -101,10 +101,10 @@ Public Class HandleBahvCashPrice
                 ' Only the largest valid last date among all securities in the folder is kept, so
                 ' the fetch resumes after the newest record present anywhere.
                 If lastUpDate < reader.iMaLastDate Then
-                    ' iMaLastDate is a yyyyMMdd integer; characters 4-5 (month), 6 on (day) and
-                    ' 0-3 (year) are rearranged to MM/dd/yyyy so IsDate can reject records whose
-                    ' date field does not form a real date.
-                    Dim checkVar As String = reader.iMaLastDate.ToString.Substring(4, 2) & "/" & reader.iMaLastDate.ToString.Substring(6) & "/" & reader.iMaLastDate.ToString.Substring(0, 4)
+                    ' iMaLastDate is a yyyyMMdd integer; it is rearranged to yyyy-MM-dd, which
+                    ' reads the same in every culture, so IsDate can reject records whose date
+                    ' field does not form a real date.
+                    Dim checkVar As String = reader.iMaLastDate.ToString.Substring(0, 4) & "-" & reader.iMaLastDate.ToString.Substring(4, 2) & "-" & reader.iMaLastDate.ToString.Substring(6)
                     If IsDate(checkVar) Then
                         lastUpDate = reader.iMaLastDate
                     End If
@@ -119,7 +119,7 @@ Public Class HandleBahvCashPrice
             Me.lastDate = "1/1/2005"
             Exit Sub
         End If
-        Me.lastDate = lastUpDate.ToString.Substring(4, 2) & "/" & lastUpDate.ToString.Substring(6) & "/" & lastUpDate.ToString.Substring(0, 4)
+        Me.lastDate = lastUpDate.ToString.Substring(0, 4) & "-" & lastUpDate.ToString.Substring(4, 2) & "-" & lastUpDate.ToString.Substring(6)
     End Sub
 
     Public Sub setLastUpdate(ByVal lDate As Date)

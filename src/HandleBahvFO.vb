@@ -118,11 +118,12 @@ Public Class HandleBahvFO
             Try
                 ' Last dates are yyyymmdd integers, so integer order matches calendar order.
                 If lastDate1 < mMasters.iMaLastDate() Then
-                    ' Rebuilds yyyymmdd as month/day/year, e.g. 20240315 gives "03/15/2024".
+                    ' Rebuilds yyyymmdd as year-month-day, e.g. 20240315 gives "2024-03-15",
+                    ' which reads the same in every culture.
                     Dim strdate As String = _
-                        mMasters.iMaLastDate.ToString.Substring(4, 2) & "/" & _
-                        mMasters.iMaLastDate.ToString.Substring(6) & "/" & _
-                        mMasters.iMaLastDate.ToString.Substring(0, 4)
+                        mMasters.iMaLastDate.ToString.Substring(0, 4) & "-" & _
+                        mMasters.iMaLastDate.ToString.Substring(4, 2) & "-" & _
+                        mMasters.iMaLastDate.ToString.Substring(6)
                     ' Only values that form a real date can become the maximum. Records that throw
                     ' are skipped by the empty Catch.
                     If IsDate(strdate) Then
@@ -139,9 +140,9 @@ Public Class HandleBahvFO
             lastDate = "1/1/2005"
             Exit Sub
         End If
-        lastDate = lastDate1.ToString.Substring(4, 2) & "/" & _
-                         lastDate1.ToString.Substring(6) & "/" & _
-                         lastDate1.ToString.Substring(0, 4)
+        lastDate = lastDate1.ToString.Substring(0, 4) & "-" & _
+                         lastDate1.ToString.Substring(4, 2) & "-" & _
+                         lastDate1.ToString.Substring(6)
     End Sub
 
     Public Sub setLastUpdate(ByVal lDate As Date)

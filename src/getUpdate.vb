@@ -112,7 +112,7 @@ Public Class HandleIndices
                 ' not stop the scan.
                 If refNo < reader.iMaLastDate Then
                     Dim curStr As String
-                    curStr = reader.iMaLastDate.ToString.Substring(4, 2) & "/" & reader.iMaLastDate.ToString.Substring(6) & "/" & reader.iMaLastDate.ToString.Substring(0, 4)
+                    curStr = reader.iMaLastDate.ToString.Substring(0, 4) & "-" & reader.iMaLastDate.ToString.Substring(4, 2) & "-" & reader.iMaLastDate.ToString.Substring(6)
                     If IsDate(curStr) Then
                         refNo = reader.iMaLastDate
                     End If
@@ -129,7 +129,7 @@ Public Class HandleIndices
             lastDate = "1/1/2005"
             Exit Sub
         End If
-        lastDate = CDate(refNo.ToString.Substring(4, 2) & "/" & refNo.ToString.Substring(6) & "/" & refNo.ToString.Substring(0, 4))
+        lastDate = CDate(refNo.ToString.Substring(0, 4) & "-" & refNo.ToString.Substring(4, 2) & "-" & refNo.ToString.Substring(6))
     End Sub
 
     ''' <summary>

@@ -231,8 +231,7 @@ Public Class ServerTests
         Assert.Equal(folder, getMetaDirectory())
         Assert.Equal(#1/3/2024#.ToShortDateString, getLastUpdateCash())
         ServerSql("insert into bhavcashprice values ('REL', 'Reliance', 1, 2, 0.5, 1.9, 100, '2024-01-04')")
-        Assert.True(cash.updateDaily(folder))
-        Assert.True(cash.updateDaily(folder))
+        DayFirst(Sub() Assert.True(cash.updateDaily(folder) AndAlso cash.updateDaily(folder)))
         Assert.Equal("20240102=1.50 20240103=1.70 20240104=1.90", Closes(folder, "REL"))
         Assert.Equal("20240103=5.50", Closes(folder, "TCS"))
 
