@@ -262,8 +262,8 @@ Public Class frmPortfolio
     ''' Save runs in a fixed order. validationoftrans must pass first because it also leaves the new
     ''' holding in totalshare. gettransactiondata copies the edited values into the row,
     ''' updatetransdata writes that row to the database, and updatesharedata then recalculates the
-    ''' average from the stored rows, only when that write succeeded. Running updatesharedata before updatetransdata would price the
-    ''' share from the old values.
+    ''' average from the stored rows, only when that write succeeded. Running updatesharedata before
+    ''' updatetransdata would price the share from the old values.
     ''' </summary>
     Private Sub cmdsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdsave.Click
 

@@ -16,7 +16,7 @@ Public Class ScreenerTests
     End Function
 
     <Fact>
-    Public Sub EveryScreenerRefusesAnEmptyFolderAndAFutureDate()
+    Public Sub EveryScreenerRefusesAnEmptyFolderAndAFutureDateAndSkipsADamagedSecurity()
         Dim screens As Form() = {New frmAverageVolumeofTenDays, New frmGapUPDown, New frmTopGainers, New frmTopHundred, New frmVolBreakout,
                                  New frmmaksNewfiftytwoweeks, New frmpivotLevels, New frmrallyingandcorrecting, New frmStockRallied, New frmstocksmovingupDown}
         ' A security whose data file is damaged is skipped, and the scan goes on without an error.
