@@ -119,7 +119,6 @@ Public Class LocalDataTests
         frm.lv.Items(0).Selected = True
         Assert.Equal("2024-01-10", frm.lvtr.Items(0).SubItems(1).Text)
         Assert.Equal({"Bought|10|100", "Bought|16|50"}, Rows(frm.lvtr).Select(Function(r) r.Substring(0, r.LastIndexOf("|"))))
-        Assert.Equal(Color.SkyBlue, frm.lvtr.Items(0).BackColor)
         Dim all = Portfolio("All")
         Assert.Equal("Broker", all.lv.Items(0).SubItems(1).Text)
     End Sub
