@@ -8,7 +8,6 @@ Imports System.Globalization
 Namespace METALIBLib
 
     Public Enum PERIODICITY
-        pDaily = 1
         PD_DAILY = 1
     End Enum
 

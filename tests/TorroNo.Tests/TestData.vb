@@ -26,7 +26,7 @@ Public Module TestData
         Dim w As New METALIBLib.MLWriter
         If Not w.IsMetastockDirectory(dir) Then w.CreateDirectory(dir)
         w.OpenDirectory(dir)
-        w.AppendSecurity(name.ToLower(), name, METALIBLib.PERIODICITY.pDaily)
+        w.AppendSecurity(name.ToLower(), name, METALIBLib.PERIODICITY.PD_DAILY)
         w.OpenSecurityBySymbol(name.ToLower())
         For i As Integer = 0 To bars.Length - 1
             Dim v As Double() = Array.ConvertAll(bars(i).Split(" "c), Function(s) Double.Parse(s, Globalization.CultureInfo.InvariantCulture))

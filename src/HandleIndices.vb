@@ -258,20 +258,18 @@ Public Class HandleIndices
         '' Open File
         Try
             writer.OpenDirectory(openDir)
-            For Each rootM As Object In mMasters.Values
-                Dim curMaster As Master = rootM
+            For Each curMaster As Master In mMasters.Values
                 If writer.bSymbolExists(curMaster.mSym) = False Then
-                    writer.AppendSecurity(curMaster.mSym, curMaster.mName, CType(1, METALIBLib.PERIODICITY))
+                    writer.AppendSecurity(curMaster.mSym, curMaster.mName, METALIBLib.PERIODICITY.PD_DAILY)
                 End If
                 ''Set Current Security
                 writer.OpenSecurityBySymbol(curMaster.mSym)
 
-                For Each secM As Object In curMaster.mSecurities.Values
+                For Each curSec As Sec In curMaster.mSecurities.Values
                     curCount += 1
                     lStatus.Text = "Converting : " & curCount
                     Application.DoEvents()
 
-                    Dim curSec As Sec = secM
                     If writer.bDateExists(CDate(curSec.mDate).ToString("yyyyMMdd")) Then Continue For
 
                     writer.AppendDataRec(CDate(curSec.mDate).ToString("yyyyMMdd"), 0, curSec.mOpen, curSec.mHigh, curSec.mLow, curSec.mClose, curSec.mVolume, 0)
@@ -307,11 +305,10 @@ Public Class HandleIndices
 
         Try
             writer.OpenDirectory(openDir)
-            For Each rootM As Object In mMasters.Values
+            For Each curMaster As Master In mMasters.Values
                 Try
                     '' instruction for Real-Time processing
                     Application.DoEvents()
-                    Dim curMaster As Master = rootM
                     curCount += 1
                     lStatus.Text = "Sorting : [" & curCount & " / " & mMasters.Count & "] " & curMaster.mSym
                     writer.OpenSecurityBySymbol(curMaster.mSym)
@@ -356,25 +353,6 @@ Public Class HandleIndices
         Dim writer As New METALIBLib.MLWriter
         writer.CreateDirectory(dName)
         writer.CloseDirectory()
-    End Sub
-
-End Class
-
-''' <summary>
-''' Opens the connection on construction. On failure a message is shown and the object keeps a
-''' closed connection.
-''' </summary>
-Public Class mainclass
-
-    Public command As New OleDbCommand
-    Public conn As New OleDbConnection
-    Public Sub New()
-        conn.ConnectionString = conStrAccess
-        Try
-            conn.Open()
-        Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Information)
-        End Try
     End Sub
 
 End Class
