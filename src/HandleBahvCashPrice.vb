@@ -150,7 +150,7 @@ Public Class HandleBahvCashPrice
 
 
         Dim rdr As SqlDataReader
-        Dim i, j As Integer
+        Dim i As Integer
         i = 0
 
         Dim mMaster As Master
@@ -245,20 +245,16 @@ Public Class HandleBahvCashPrice
         writer = New MLWriterClass
         Try
             writer.OpenDirectory(openDir)
-            Dim obj As Object
             Dim mSec As Sec
-            For Each obj In Me.mMasters.Values
-                mMaster = CType(obj, Master)
+            For Each mMaster In Me.mMasters.Values
                 If Not writer.bSymbolExists(mMaster.mSym) Then
-                    writer.AppendSecurity(mMaster.mSym, mMaster.mName, PERIODICITY.pDaily)
+                    writer.AppendSecurity(mMaster.mSym, mMaster.mName, PERIODICITY.PD_DAILY)
                 End If
                 writer.OpenSecurityBySymbol(mMaster.mSym)
-                Dim obj2 As Object
-                For Each obj2 In mMaster.mSecurities.Values
+                For Each mSec In mMaster.mSecurities.Values
                     i = i + 1
                     lStatus.Text = "Converting : " & i
                     Application.DoEvents()
-                    mSec = CType(obj2, Sec)
                     ' Dates already in the security are skipped, so running again over the same
                     ' rows adds nothing twice.
                     If Not writer.bDateExists(CInt(CDate(mSec.mDate).ToString("yyyyMMdd"))) Then
@@ -296,12 +292,10 @@ Public Class HandleBahvCashPrice
         Dim j As Integer = 0
         Try
             writer.OpenDirectory(openDir)
-            Dim obj As Object
-            For Each obj In Me.mMasters.Values
+            For Each mMaster In Me.mMasters.Values
                 ' A security that fails to open or sort is skipped and the rest are still sorted.
                 Try
                     Application.DoEvents()
-                    mMaster = CType(obj, TorroNo.Master)
                     j = j + 1
                     lStatus.Text = "Sorting : [" & j & " / " & mMasters.Count & "] " & mMaster.mSym
                     writer.OpenSecurityBySymbol(mMaster.mSym)

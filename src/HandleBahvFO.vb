@@ -22,7 +22,6 @@ Public Class HandleBahvFO
         Dim cString As String
         cString = " update SoftSystem set metaFOPath = ? "
 
-        Dim k As Integer
         Try
 
             With cmAccess
@@ -30,7 +29,7 @@ Public Class HandleBahvFO
                 .Connection = cnAccess
                 .Parameters.AddWithValue("?", oDir)
                 cnAccess.Open()
-                k = .ExecuteNonQuery
+                .ExecuteNonQuery()
 
             End With
 
@@ -104,45 +103,45 @@ Public Class HandleBahvFO
     ''' not a MetaStock directory, or holds no dated record, starts from 1/1/2005.
     ''' </summary>
     Public Sub getLastUpdate(ByVal oDir As String)
-        Dim lastDate1 As Integer = 0
-        Dim mMasters As New METALIBLib.MLReader
-        If Not mMasters.IsMetastockDirectory(oDir) Then
+        Dim lastUpDate As Integer = 0
+        Dim reader As New METALIBLib.MLReader
+        If Not reader.IsMetastockDirectory(oDir) Then
             lastDate = "1/1/2005"
             Exit Sub
         End If
 
-        mMasters.OpenDirectory(oDir)
-        mMasters.ReadMaster()
-        While mMasters.iMaRecordsLeft > 0
+        reader.OpenDirectory(oDir)
+        reader.ReadMaster()
+        While reader.iMaRecordsLeft > 0
 
             Try
                 ' Last dates are yyyymmdd integers, so integer order matches calendar order.
-                If lastDate1 < mMasters.iMaLastDate() Then
+                If lastUpDate < reader.iMaLastDate() Then
                     ' Rebuilds yyyymmdd as year-month-day, e.g. 20240315 gives "2024-03-15",
                     ' which reads the same in every culture.
                     Dim strdate As String = _
-                        mMasters.iMaLastDate.ToString.Substring(0, 4) & "-" & _
-                        mMasters.iMaLastDate.ToString.Substring(4, 2) & "-" & _
-                        mMasters.iMaLastDate.ToString.Substring(6)
+                        reader.iMaLastDate.ToString.Substring(0, 4) & "-" & _
+                        reader.iMaLastDate.ToString.Substring(4, 2) & "-" & _
+                        reader.iMaLastDate.ToString.Substring(6)
                     ' Only values that form a real date can become the maximum. Records that throw
                     ' are skipped by the empty Catch.
                     If IsDate(strdate) Then
-                        lastDate1 = mMasters.iMaLastDate
+                        lastUpDate = reader.iMaLastDate
                     End If
                 End If
             Catch ex As Exception
 
             End Try
-            mMasters.ReadMaster()
+            reader.ReadMaster()
         End While
-        mMasters.CloseDirectory()
-        If lastDate1 = 0 Then
+        reader.CloseDirectory()
+        If lastUpDate = 0 Then
             lastDate = "1/1/2005"
             Exit Sub
         End If
-        lastDate = lastDate1.ToString.Substring(0, 4) & "-" & _
-                         lastDate1.ToString.Substring(4, 2) & "-" & _
-                         lastDate1.ToString.Substring(6)
+        lastDate = lastUpDate.ToString.Substring(0, 4) & "-" & _
+                         lastUpDate.ToString.Substring(4, 2) & "-" & _
+                         lastUpDate.ToString.Substring(6)
     End Sub
 
     Public Sub setLastUpdate(ByVal lDate As Date)
@@ -154,7 +153,6 @@ Public Class HandleBahvFO
         ' older cannot rewind it.
         cString = " update SoftSystem set lastBhavFO = ? where lastBhavFO < ? "
 
-        Dim k As Integer
         Try
 
             With cmAccess
@@ -164,7 +162,7 @@ Public Class HandleBahvFO
                 .Parameters.Add("?", OleDbType.Date).Value = lDate.Date
                 .Parameters.Add("?", OleDbType.Date).Value = lDate.Date
                 cnAccess.Open()
-                k = .ExecuteNonQuery
+                .ExecuteNonQuery()
 
             End With
 
@@ -211,12 +209,12 @@ Public Class HandleBahvFO
                 ' Lets the form repaint the row counter during a long read.
                 Application.DoEvents()
                 ' Rows without a symbol are skipped.
-                If IsDBNull(dr(0)) Then GoTo cont
-                Dim sim As String = dr(0)
-                If Not mMasters.Contains(sim) Then
-                    mMasters.Add(sim, New Master)
+                If IsDBNull(dr(0)) Then Continue While
+                Dim sym As String = dr(0)
+                If Not mMasters.Contains(sym) Then
+                    mMasters.Add(sym, New Master)
                 End If
-                mst = CType(mMasters(sim), Master)
+                mst = CType(mMasters(sym), Master)
                 mst.mSym = dr(0)
                 If Not IsDBNull(dr(1)) Then
                     mst.mName = dr(1)
@@ -256,11 +254,6 @@ Public Class HandleBahvFO
                 ' Keys run 1, 2, 3… in the order rows arrive.
                 mst.mSecurities.Add(mst.mSecurities.Count + 1, tsec)
 
-                GoTo cont
-
-
-cont:
-
             End While
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
@@ -286,18 +279,16 @@ cont:
 
             Dim mst As Master
 
-            For Each k As Object In mMasters.Values
-                mst = CType(k, Master)
+            For Each mst In mMasters.Values
                 ' New symbols are added to the folder before their records are written.
                 If Not mWriter.bSymbolExists(mst.mSym) Then
                     mWriter.AppendSecurity(mst.mSym, mst.mName, METALIBLib.PERIODICITY.PD_DAILY)
                 End If
                 mWriter.OpenSecurityBySymbol(mst.mSym)
-                For Each l1 As Object In mst.mSecurities.Values
+                For Each sec As Sec In mst.mSecurities.Values
                     l += 1
                     lStatus.Text = "Converting. : " & l
                     Application.DoEvents()
-                    Dim sec As Sec = CType(l1, Sec)
                     ' Days already in the security are skipped, so reruns add no duplicates. A
                     ' date of 15 March 2024 becomes the key 20240315.
                     If Not mWriter.bDateExists(CInt(CDate(sec.mDate).ToString("yyyyMMdd"))) Then
@@ -312,7 +303,6 @@ cont:
                         End If
 
                     End If
-                    sec = Nothing
                 Next
                 ' Each symbol's rows are released once written, in date order.
                 mst.mSecurities = Nothing
