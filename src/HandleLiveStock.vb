@@ -23,8 +23,8 @@ Public Class HandleLiveStock
     Public mainForm As Form1
     Public th As Thread
     Public mCancelled As Boolean
-    Public metaDirectory As String
-    Public metaDirectory1 As String
+    Public lStockDirectory As String
+    Public acdeDirectory As String
     Public mre As New ManualResetEvent(False)
     ''' <summary>
     ''' Previous-day closes per index, filled by getMaximum. A missing or null price leaves 0.
@@ -36,9 +36,9 @@ Public Class HandleLiveStock
         mainForm = mform
     End Sub
 
-    Public Sub startThread(ByVal oDir As String, ByVal odir1 As String)
-        metaDirectory = oDir
-        metaDirectory1 = odir1
+    Public Sub startThread(ByVal lDir As String, ByVal aDir As String)
+        lStockDirectory = lDir
+        acdeDirectory = aDir
 
         th = New Thread(AddressOf Me.start)
         th.Priority = ThreadPriority.AboveNormal
@@ -145,7 +145,7 @@ Public Class HandleLiveStock
         getDateTime()
         While Not mCancelled
             sDate = Now
-            updateDaily(metaDirectory, metaDirectory1)
+            updateDaily(lStockDirectory, acdeDirectory)
             eDate = Now
             ' diffMin holds the seconds left in a 60-second cycle. For example, an update taking
             ' 12 s leaves a 48 s wait. An update running past 60 s gives a negative value, which
@@ -190,12 +190,12 @@ Public Class HandleLiveStock
     ''' <summary>
     ''' Returns True only when the fetch, the folder writes and the mark update have all run.
     ''' </summary>
-    Public Function updateDaily(ByVal openDir As String, ByVal openDir1 As String) As Boolean
+    Public Function updateDaily(ByVal lDir As String, ByVal aDir As String) As Boolean
         ' The mark is saved only after both the fetch and the folder writes succeed. A failed
         ' cycle retries from the same mark on the next pass.
         If fetchDaily() Then
             ' The folders are written and the index panel filled on the main window's thread.
-            If mainForm.Invoke(New Func(Of String, String, Boolean)(AddressOf createDaily), openDir, openDir1) Then
+            If mainForm.Invoke(New Func(Of String, String, Boolean)(AddressOf createDaily), lDir, aDir) Then
                 setLastUpdate(lastDate)
                 Return True
             End If
@@ -402,93 +402,89 @@ Public Class HandleLiveStock
         Return True
     End Function
 
-    Public Function createDaily(ByVal openDir As String, ByVal openDir1 As String) As Boolean
+    Public Function createDaily(ByVal lDir As String, ByVal aDir As String) As Boolean
 
-        Dim myVarWriter As New MLWriter
-        Dim myVarWriter1 As New MLWriter
-        Dim myVarReader As New MLReader
+        Dim lStockWriter As New MLWriter
+        Dim acdeWriter As New MLWriter
+        Dim reader As New MLReader
 
         Try
-            myVarWriter.OpenDirectory(openDir)
-            myVarWriter1.OpenDirectory(openDir1)
+            lStockWriter.OpenDirectory(lDir)
+            acdeWriter.OpenDirectory(aDir)
             ' Hashtable order is not defined, so symbols are written in no fixed order.
-            For Each obj As Object In mMasters.Values
-                Dim mas As MasterIntraday
-                mas = obj
+            For Each mas As MasterIntraday In mMasters.Values
                 ' A symbol is registered in each folder only the first time it is seen there.
-                If Not myVarWriter.bSymbolExists(mas.mSym) Then
-                    myVarWriter.AppendIntradaySecurity(mas.mSym, mas.mName, INTERVAL.IL_1_MINUTE, mas.mSTime, mas.mETime)
+                If Not lStockWriter.bSymbolExists(mas.mSym) Then
+                    lStockWriter.AppendIntradaySecurity(mas.mSym, mas.mName, INTERVAL.IL_1_MINUTE, mas.mSTime, mas.mETime)
                 End If
-                If Not myVarWriter1.bSymbolExists(mas.mSym) Then
-                    myVarWriter1.AppendIntradaySecurity(mas.mSym, mas.mName, INTERVAL.IL_1_MINUTE, mas.mSTime, mas.mETime)
+                If Not acdeWriter.bSymbolExists(mas.mSym) Then
+                    acdeWriter.AppendIntradaySecurity(mas.mSym, mas.mName, INTERVAL.IL_1_MINUTE, mas.mSTime, mas.mETime)
                 End If
-                myVarWriter.OpenSecurityBySymbol(mas.mSym)
-                myVarWriter1.OpenSecurityBySymbol(mas.mSym)
+                lStockWriter.OpenSecurityBySymbol(mas.mSym)
+                acdeWriter.OpenSecurityBySymbol(mas.mSym)
 
-                For Each obj1 As Object In mas.mSecurities.Values
-                    Dim sec As Sec
-                    sec = obj1
+                For Each sec As Sec In mas.mSecurities.Values
                     ' The date is written as a yyyyMMdd integer and the time as an HHmmss integer.
                     ' 14:05:09 becomes 140509, and 09:30:00 becomes 93000 because the integer
                     ' loses its leading zero.
-                    myVarWriter.AppendIntradayDataRec(CType(CType(sec.mDate, Date).ToString("yyyyMMdd"), Integer), CType(Format(CType(sec.mTime, Date).Hour, "00") & Format(CType(sec.mTime, Date).Minute, "00") & Format(CType(sec.mTime, Date).Second, "00"), Integer), sec.mOpen, sec.mHigh, sec.mLow, sec.mClose, sec.mVolume, 0)
-                    myVarWriter1.AppendDataRec(CType(CType(sec.mDate, Date).ToString("yyyyMMdd"), Integer), CType(Format(CType(sec.mTime, Date).Hour, "00") & Format(CType(sec.mTime, Date).Minute, "00") & Format(CType(sec.mTime, Date).Second, "00"), Integer), sec.mOpen, sec.mHigh, sec.mLow, sec.mClose, sec.mVolume, 0)
+                    lStockWriter.AppendIntradayDataRec(CType(CType(sec.mDate, Date).ToString("yyyyMMdd"), Integer), CType(Format(sec.mTime.Hour, "00") & Format(sec.mTime.Minute, "00") & Format(sec.mTime.Second, "00"), Integer), sec.mOpen, sec.mHigh, sec.mLow, sec.mClose, sec.mVolume, 0)
+                    acdeWriter.AppendDataRec(CType(CType(sec.mDate, Date).ToString("yyyyMMdd"), Integer), CType(Format(sec.mTime.Hour, "00") & Format(sec.mTime.Minute, "00") & Format(sec.mTime.Second, "00"), Integer), sec.mOpen, sec.mHigh, sec.mLow, sec.mClose, sec.mVolume, 0)
 
                     ' Moves the mark to the newest row seen. A later date replaces both date and
                     ' time. On the same date the time only increases.
                     If lastDate <= CType(sec.mDate, Date) Then
                         If lastDate = CType(sec.mDate, Date) Then
-                            If lastTime < CType(sec.mTime, Date) Then lastTime = CType(sec.mTime, Date)
+                            If lastTime < sec.mTime Then lastTime = sec.mTime
                         Else
-                            lastTime = CType(sec.mTime, Date)
+                            lastTime = sec.mTime
                         End If
                         lastDate = CType(sec.mDate, Date)
                     End If
                 Next
                 ' The rows came newest first, so each security is put in date and time order.
-                myVarWriter.SortEx()
-                myVarWriter1.SortEx()
-                myVarWriter.CloseSecurity()
-                myVarWriter1.CloseSecurity()
+                lStockWriter.SortEx()
+                acdeWriter.SortEx()
+                lStockWriter.CloseSecurity()
+                acdeWriter.CloseSecurity()
             Next
-            myVarWriter.CloseDirectory()
-            myVarWriter1.CloseDirectory()
+            lStockWriter.CloseDirectory()
+            acdeWriter.CloseDirectory()
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             Return False
         Finally
             ' These calls run even when a write throws, so each folder is released on every path.
-            myVarWriter.CloseSecurity()
-            myVarWriter.CloseDirectory()
-            myVarWriter1.CloseSecurity()
-            myVarWriter1.CloseDirectory()
+            lStockWriter.CloseSecurity()
+            lStockWriter.CloseDirectory()
+            acdeWriter.CloseSecurity()
+            acdeWriter.CloseDirectory()
         End Try
 
         Try
-            myVarReader.OpenDirectory(openDir1)
+            reader.OpenDirectory(aDir)
             ' Reads back from the second folder only. SeekToEnd followed by Seek(-1) positions on
             ' the last record, so the newest bar is what ends up displayed.
-            myVarReader.OpenSecurityBySymbol("^NSEBANK")
-            myVarReader.SeekToEnd()
-            myVarReader.Seek(-1)
-            While myVarReader.iSeRecordsLeft > 0
-                myVarReader.ReadDay()
+            reader.OpenSecurityBySymbol("^NSEBANK")
+            reader.SeekToEnd()
+            reader.Seek(-1)
+            While reader.iSeRecordsLeft > 0
+                reader.ReadDay()
 
-                mainForm.TextBox1.Text = FormatNumber(myVarReader.dSeOpen, 3)
-                mainForm.TextBox6.Text = FormatNumber(myVarReader.dSeHigh, 3)
-                mainForm.TextBox11.Text = FormatNumber(myVarReader.dSeLow, 3)
-                mainForm.TextBox16.Text = FormatNumber(myVarReader.dSeClose, 3)
+                mainForm.TextBox1.Text = FormatNumber(reader.dSeOpen, 3)
+                mainForm.TextBox6.Text = FormatNumber(reader.dSeHigh, 3)
+                mainForm.TextBox11.Text = FormatNumber(reader.dSeLow, 3)
+                mainForm.TextBox16.Text = FormatNumber(reader.dSeClose, 3)
 
                 mainForm.TextBox21.Text = FormatNumber(maxNseBank, 3)
                 ' Percent change against the previous close. A close of 105 against 100 shows
                 ' 5.00. When maxNseBank is 0, Double division gives Infinity or NaN instead of
                 ' throwing.
-                mainForm.TextBox26.Text = FormatNumber(100 * (myVarReader.dSeClose - maxNseBank) / maxNseBank, 2)
+                mainForm.TextBox26.Text = FormatNumber(100 * (reader.dSeClose - maxNseBank) / maxNseBank, 2)
                 ' The first index sets the timestamp unconditionally. Each later index replaces it
                 ' only with a newer one, so the label ends up showing the newest bar across all
                 ' five.
-                Me.mainForm.Label16.Text = Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime)
+                Me.mainForm.Label16.Text = Me.getDate(reader.iSeDate, reader.iSeTime)
 
                 ' The box shows the absolute value. Direction is carried by the red or green color
                 ' and image index 10 or 11.
@@ -503,27 +499,27 @@ Public Class HandleLiveStock
                     mainForm.Label17.ImageIndex = 11
                 End If
             End While
-            myVarReader.CloseSecurity()
+            reader.CloseSecurity()
 
-            myVarReader.OpenSecurityBySymbol("^NSEI")
-            myVarReader.SeekToEnd()
-            myVarReader.Seek(-1)
-            While myVarReader.iSeRecordsLeft > 0
-                myVarReader.ReadDay()
+            reader.OpenSecurityBySymbol("^NSEI")
+            reader.SeekToEnd()
+            reader.Seek(-1)
+            While reader.iSeRecordsLeft > 0
+                reader.ReadDay()
 
-                mainForm.TextBox2.Text = FormatNumber(myVarReader.dSeOpen, 3)
-                mainForm.TextBox7.Text = FormatNumber(myVarReader.dSeHigh, 3)
-                mainForm.TextBox12.Text = FormatNumber(myVarReader.dSeLow, 3)
-                mainForm.TextBox17.Text = FormatNumber(myVarReader.dSeClose, 3)
+                mainForm.TextBox2.Text = FormatNumber(reader.dSeOpen, 3)
+                mainForm.TextBox7.Text = FormatNumber(reader.dSeHigh, 3)
+                mainForm.TextBox12.Text = FormatNumber(reader.dSeLow, 3)
+                mainForm.TextBox17.Text = FormatNumber(reader.dSeClose, 3)
 
                 mainForm.TextBox22.Text = FormatNumber(maxNsei, 3)
-                mainForm.TextBox27.Text = FormatNumber(100 * (myVarReader.dSeClose - maxNsei) / maxNsei, 2)
+                mainForm.TextBox27.Text = FormatNumber(100 * (reader.dSeClose - maxNsei) / maxNsei, 2)
 
                 If Me.mainForm.Label16.Text = "" Then
-                    Me.mainForm.Label16.Text = Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime)
+                    Me.mainForm.Label16.Text = Me.getDate(reader.iSeDate, reader.iSeTime)
                 Else
-                    If CType(Me.mainForm.Label16.Text, Date) < Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime) Then
-                        Me.mainForm.Label16.Text = Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime)
+                    If CType(Me.mainForm.Label16.Text, Date) < Me.getDate(reader.iSeDate, reader.iSeTime) Then
+                        Me.mainForm.Label16.Text = Me.getDate(reader.iSeDate, reader.iSeTime)
                     End If
                 End If
 
@@ -538,27 +534,27 @@ Public Class HandleLiveStock
                     mainForm.Label18.ImageIndex = 11
                 End If
             End While
-            myVarReader.CloseSecurity()
+            reader.CloseSecurity()
 
-            myVarReader.OpenSecurityBySymbol("^BSESN")
-            myVarReader.SeekToEnd()
-            myVarReader.Seek(-1)
-            While myVarReader.iSeRecordsLeft > 0
-                myVarReader.ReadDay()
+            reader.OpenSecurityBySymbol("^BSESN")
+            reader.SeekToEnd()
+            reader.Seek(-1)
+            While reader.iSeRecordsLeft > 0
+                reader.ReadDay()
 
-                mainForm.TextBox3.Text = FormatNumber(myVarReader.dSeOpen, 3)
-                mainForm.TextBox8.Text = FormatNumber(myVarReader.dSeHigh, 3)
-                mainForm.TextBox13.Text = FormatNumber(myVarReader.dSeLow, 3)
-                mainForm.TextBox18.Text = FormatNumber(myVarReader.dSeClose, 3)
+                mainForm.TextBox3.Text = FormatNumber(reader.dSeOpen, 3)
+                mainForm.TextBox8.Text = FormatNumber(reader.dSeHigh, 3)
+                mainForm.TextBox13.Text = FormatNumber(reader.dSeLow, 3)
+                mainForm.TextBox18.Text = FormatNumber(reader.dSeClose, 3)
 
                 mainForm.TextBox23.Text = FormatNumber(maxBsesn, 3)
-                mainForm.TextBox28.Text = FormatNumber(100 * (myVarReader.dSeClose - maxBsesn) / maxBsesn, 2)
+                mainForm.TextBox28.Text = FormatNumber(100 * (reader.dSeClose - maxBsesn) / maxBsesn, 2)
 
                 If Me.mainForm.Label16.Text = "" Then
-                    Me.mainForm.Label16.Text = Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime)
+                    Me.mainForm.Label16.Text = Me.getDate(reader.iSeDate, reader.iSeTime)
                 Else
-                    If CType(Me.mainForm.Label16.Text, Date) < Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime) Then
-                        Me.mainForm.Label16.Text = Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime)
+                    If CType(Me.mainForm.Label16.Text, Date) < Me.getDate(reader.iSeDate, reader.iSeTime) Then
+                        Me.mainForm.Label16.Text = Me.getDate(reader.iSeDate, reader.iSeTime)
                     End If
                 End If
 
@@ -573,27 +569,27 @@ Public Class HandleLiveStock
                     mainForm.Label19.ImageIndex = 11
                 End If
             End While
-            myVarReader.CloseSecurity()
+            reader.CloseSecurity()
 
-            myVarReader.OpenSecurityBySymbol("^CRSMID")
-            myVarReader.SeekToEnd()
-            myVarReader.Seek(-1)
-            While myVarReader.iSeRecordsLeft > 0
-                myVarReader.ReadDay()
+            reader.OpenSecurityBySymbol("^CRSMID")
+            reader.SeekToEnd()
+            reader.Seek(-1)
+            While reader.iSeRecordsLeft > 0
+                reader.ReadDay()
 
-                mainForm.TextBox4.Text = FormatNumber(myVarReader.dSeOpen, 3)
-                mainForm.TextBox9.Text = FormatNumber(myVarReader.dSeHigh, 3)
-                mainForm.TextBox14.Text = FormatNumber(myVarReader.dSeLow, 3)
-                mainForm.TextBox19.Text = FormatNumber(myVarReader.dSeClose, 3)
+                mainForm.TextBox4.Text = FormatNumber(reader.dSeOpen, 3)
+                mainForm.TextBox9.Text = FormatNumber(reader.dSeHigh, 3)
+                mainForm.TextBox14.Text = FormatNumber(reader.dSeLow, 3)
+                mainForm.TextBox19.Text = FormatNumber(reader.dSeClose, 3)
 
                 mainForm.TextBox24.Text = FormatNumber(maxCrsmid, 3)
-                mainForm.TextBox29.Text = FormatNumber(100 * (myVarReader.dSeClose - maxCrsmid) / maxCrsmid, 2)
+                mainForm.TextBox29.Text = FormatNumber(100 * (reader.dSeClose - maxCrsmid) / maxCrsmid, 2)
 
                 If Me.mainForm.Label16.Text = "" Then
-                    Me.mainForm.Label16.Text = Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime)
+                    Me.mainForm.Label16.Text = Me.getDate(reader.iSeDate, reader.iSeTime)
                 Else
-                    If CType(Me.mainForm.Label16.Text, Date) < Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime) Then
-                        Me.mainForm.Label16.Text = Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime)
+                    If CType(Me.mainForm.Label16.Text, Date) < Me.getDate(reader.iSeDate, reader.iSeTime) Then
+                        Me.mainForm.Label16.Text = Me.getDate(reader.iSeDate, reader.iSeTime)
                     End If
                 End If
 
@@ -608,27 +604,27 @@ Public Class HandleLiveStock
                     mainForm.Label20.ImageIndex = 11
                 End If
             End While
-            myVarReader.CloseSecurity()
+            reader.CloseSecurity()
 
-            myVarReader.OpenSecurityBySymbol("^CNXIT")
-            myVarReader.SeekToEnd()
-            myVarReader.Seek(-1)
-            While myVarReader.iSeRecordsLeft > 0
-                myVarReader.ReadDay()
+            reader.OpenSecurityBySymbol("^CNXIT")
+            reader.SeekToEnd()
+            reader.Seek(-1)
+            While reader.iSeRecordsLeft > 0
+                reader.ReadDay()
 
-                mainForm.TextBox5.Text = FormatNumber(myVarReader.dSeOpen, 3)
-                mainForm.TextBox10.Text = FormatNumber(myVarReader.dSeHigh, 3)
-                mainForm.TextBox15.Text = FormatNumber(myVarReader.dSeLow, 3)
-                mainForm.TextBox20.Text = FormatNumber(myVarReader.dSeClose, 3)
+                mainForm.TextBox5.Text = FormatNumber(reader.dSeOpen, 3)
+                mainForm.TextBox10.Text = FormatNumber(reader.dSeHigh, 3)
+                mainForm.TextBox15.Text = FormatNumber(reader.dSeLow, 3)
+                mainForm.TextBox20.Text = FormatNumber(reader.dSeClose, 3)
 
                 mainForm.TextBox25.Text = FormatNumber(maxCnxit, 3)
-                mainForm.TextBox30.Text = FormatNumber(100 * (myVarReader.dSeClose - maxCnxit) / maxCnxit, 2)
+                mainForm.TextBox30.Text = FormatNumber(100 * (reader.dSeClose - maxCnxit) / maxCnxit, 2)
 
                 If Me.mainForm.Label16.Text = "" Then
-                    Me.mainForm.Label16.Text = Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime)
+                    Me.mainForm.Label16.Text = Me.getDate(reader.iSeDate, reader.iSeTime)
                 Else
-                    If CType(Me.mainForm.Label16.Text, Date) < Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime) Then
-                        Me.mainForm.Label16.Text = Me.getDate(myVarReader.iSeDate, myVarReader.iSeTime)
+                    If CType(Me.mainForm.Label16.Text, Date) < Me.getDate(reader.iSeDate, reader.iSeTime) Then
+                        Me.mainForm.Label16.Text = Me.getDate(reader.iSeDate, reader.iSeTime)
                     End If
                 End If
 
@@ -643,7 +639,7 @@ Public Class HandleLiveStock
                     mainForm.Label21.ImageIndex = 11
                 End If
             End While
-            myVarReader.CloseSecurity()
+            reader.CloseSecurity()
 
             ' The text is parsed back to a Date for reformatting. The h specifier is 12-hour, and
             ' no AM/PM marker is added.
@@ -653,18 +649,17 @@ Public Class HandleLiveStock
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             Return False
         Finally
-            myVarReader.CloseSecurity()
-            myVarReader.CloseDirectory()
+            reader.CloseSecurity()
+            reader.CloseDirectory()
         End Try
         Return True
 
     End Function
 
     ''' <summary>
-    ''' Rebuilds a Date from the integer date and time forms written at 372.
+    ''' Rebuilds a Date from the integer date and time forms createDaily writes.
     ''' </summary>
     Public Function getDate(ByVal iDate As Integer, ByVal iTime As Integer) As Date
-        Dim dDate As Date
         Dim dStr As String
         ' The yyyyMMdd digits are rearranged to month/day/year text, which is parsed as such
         ' whatever the current culture.
@@ -675,8 +670,7 @@ Public Class HandleLiveStock
         Else
             dStr &= " " & CType(iTime, String).Substring(0, 1) & ":" & CType(iTime, String).Substring(1, 2) & ":" & CType(iTime, String).Substring(3, 2)
         End If
-        dDate = Date.Parse(dStr, Globalization.CultureInfo.InvariantCulture)
-        Return dDate
+        Return Date.Parse(dStr, Globalization.CultureInfo.InvariantCulture)
     End Function
 
     ''' <summary>
