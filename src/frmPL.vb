@@ -380,7 +380,7 @@ Public Class frmPL
                              "# and  transacDate <= #" & dtp2.Value.ToShortDateString & _
                              "# and transacShare = '0'  group by shareId "
         Dim sAmount, avp As Double
-        Dim NS, sharesold As Integer
+        Dim NS As Integer
 
 
         comPL.CommandText = sql
@@ -617,10 +617,8 @@ Public Class frmPL
     Sub showReport(ByVal lv As ListView, Optional ByVal head As String = "", Optional ByVal sHead As String = "", Optional ByVal foot As String = "")
 
         Dim colCount As Integer = 0
-        Dim fTitleEnd As Integer
         Dim fTitle As Integer = 0
         Dim fTitleRow As Integer = 0
-        Dim cCount As Integer
         Dim r As Integer
         Dim c As Integer
         Dim curItem As ListViewItem

@@ -93,9 +93,8 @@ Public Class frmTopGainers
 
     Public Sub showData()
         reader = New MLReader
-        Dim myItem As ListViewItem
         Dim i As Integer
-        Dim closeP, closePYsd, PercentgainorLoss, volYsd, volTdy As Double
+        Dim closeP, closePYsd, PercentgainorLoss, volTdy As Double
 
         Try
             i = 0

@@ -105,16 +105,9 @@ Public Class frmTopHundred
 
     Function TopHundredData() As Object
 
-        Dim reader As MLReader = New MLReaderClass
-        Dim hsTable As New Hashtable
-        Dim ctrInsert As Integer = 0
-
         Dim i As Integer 'ctr var
         Dim j As Integer = 0 'ctr var 2
-        Dim tempName As String 'variable storing highvolume stockname
         Dim index As Integer = lv.Items.Count 'index for inserting into arraylist
-
-        Dim tempSecurity As metSecurity
 
         ' Exits when there are 100 or fewer rows, since there is nothing to trim.
         If lv.Items.Count < 101 Then
@@ -159,10 +152,7 @@ Public Class frmTopHundred
         lv.Items.Clear()
 
         Dim tempSecurity As metSecurity
-        Dim o As Object
-        For Each o In hsTable.Values  'BY VALUE
-
-            tempSecurity = o
+        For Each tempSecurity In hsTable.Values  'BY VALUE
             lv.Items.Add(ctrrow + 1)
             With lv.Items(ctrrow).SubItems
                 .Add(dtp.Value.ToShortDateString)
@@ -178,11 +168,9 @@ Public Class frmTopHundred
     End Sub
     Function getMinimum(ByVal hsTable As Hashtable) As String
         Dim tempSecurity As metSecurity
-        Dim o As Object
         Dim min As Integer
         Dim temp As String
-        For Each o In hsTable.Values
-            tempSecurity = o
+        For Each tempSecurity In hsTable.Values
             ' No name taken yet means the first entry seeds it. The result is Nothing for an
             ' empty table.
             If temp Is Nothing Then
@@ -198,7 +186,7 @@ Public Class frmTopHundred
         Next
         Return temp
     End Function
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTopHundred_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim tooltip As New System.Windows.Forms.ToolTip
         tooltip.SetToolTip(Me.dtp, " Select Last  Trade Date")
         tooltip.SetToolTip(Me.txtchoosedirectery, " Enter MetaStock File Path")
@@ -224,10 +212,8 @@ Public Class frmTopHundred
     Function insertAscending(ByVal hsTable As Hashtable) As String
 
         Dim i As Integer
-        Dim index As Integer
         Dim tempSecurity As New metSecurity
 
-        Dim valueptr As Integer
         i = 0
         Dim y As Boolean = False
 
@@ -241,11 +227,7 @@ Public Class frmTopHundred
 
         Dim ctr As Integer = 0
         lv.Items.Clear()
-        Dim tempitem As ListViewItem
-        Dim o As Object
-        For Each o In hsTable.Values  'BY VALUE
-
-            tempSecurity = o
+        For Each tempSecurity In hsTable.Values  'BY VALUE
             lv.Items.Add(ctr + 1)
             With lv.Items(ctr).SubItems
                 .Add(dtp.Value.ToShortDateString)

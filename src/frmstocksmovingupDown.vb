@@ -78,7 +78,7 @@ Public Class frmstocksmovingupDown
     Sub showData()
         reader = New METALIBLib.MLReaderClass()
         Try
-            Dim HH, c, LL As Double
+            Dim c As Double
             Dim cur_high, cur_low As Double
             Dim z, flag As Integer
             Dim HH1, HH2, HH3 As Double
