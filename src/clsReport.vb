@@ -1,6 +1,6 @@
 Public Class clsReport
 
-    Public oWord As Excel.Application
+    Public oExcel As Excel.Application
     Public oBook As Excel.Workbook
     Public oSheet As Excel.Worksheet
     Public oRange As Excel.Range
@@ -9,7 +9,7 @@ Public Class clsReport
     Sub New()
         ' Starts a hidden Excel instance when the report object is created. It stays hidden until
         ' showReport sets Visible.
-        oWord = CreateObject("Excel.Application")
+        oExcel = CreateObject("Excel.Application")
     End Sub
 
     Public Sub showReport(ByVal lv As ListView, Optional ByVal head As String = "", Optional ByVal sHead As String = "", Optional ByVal foot As String = "")
@@ -22,7 +22,7 @@ Public Class clsReport
         Dim lvi As ListViewItem
 
         ' Each call adds a new workbook to the same Excel instance.
-        oBook = oWord.Workbooks.Add
+        oBook = oExcel.Workbooks.Add
         oSheet = oBook.Worksheets.Add
 
 
@@ -38,7 +38,7 @@ Public Class clsReport
             oSheet.Cells(i, 1).Font.Name = "Arial"
             oSheet.Cells(i, 1).Font.Bold = True
             oSheet.Cells(i, 1).Font.Size = 20
-            oSheet.Cells(i, 1).HorizontalAlignment = -4108
+            oSheet.Cells(i, 1).HorizontalAlignment = Excel.XlVAlign.xlVAlignCenter
             ' Skipping two rows leaves one blank row under the title.
             i += 2
         End If
@@ -105,7 +105,7 @@ Public Class clsReport
 
         i += 1
         'show document
-        oWord.Visible = True
+        oExcel.Visible = True
     End Sub
 
 

@@ -10,7 +10,7 @@ Public Class frmPL
     ''' Set by getBrokerId and used by every query on this form.
     ''' </summary>
     Dim bHouseId As Integer
-    Public oWord As Excel.Application
+    Public oExcel As Excel.Application
     Public oBook As Excel.Workbook
     Public oSheet As Excel.Worksheet
     Public oRange As Excel.Range
@@ -60,7 +60,7 @@ Public Class frmPL
 
         ' A single Excel instance is started with the form and reused by every export. Each export
         ' adds a new workbook and leaves Excel open and visible.
-        oWord = CType(CreateObject("Excel.Application"), Excel.Application)
+        oExcel = CType(CreateObject("Excel.Application"), Excel.Application)
         oDir = getMetaDirectory()
 
     End Sub
@@ -625,7 +625,7 @@ Public Class frmPL
         Dim fRow As Integer = 0
         Dim foot1 As Integer = 0
 
-        oBook = oWord.Workbooks.Add
+        oBook = oExcel.Workbooks.Add
         oSheet = CType(oBook.Worksheets.Add, Excel.Worksheet)
         colCount = lv.Columns.Count
         r = 1
@@ -699,7 +699,7 @@ Public Class frmPL
         End If
 
         r = r + 1
-        oWord.Visible = True
+        oExcel.Visible = True
 
     End Sub
 
