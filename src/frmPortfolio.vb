@@ -23,7 +23,7 @@ Public Class frmPortfolio
         MdiParent = pForm
     End Sub
 
-    Private Sub cmdclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdclose.Click
         Me.Close()
     End Sub
 
@@ -73,7 +73,6 @@ Public Class frmPortfolio
 
     Private Sub cmdsold_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdsold.Click
 
-        Dim sol As DialogResult
         Dim shares As frmsharesold
 
         If cmbbroker.SelectedItem = "All" Then Exit Sub
@@ -84,7 +83,7 @@ Public Class frmPortfolio
         End If
         If lv.SelectedItems.Count > 0 Then
             shares = New frmsharesold(lv.SelectedItems(0).SubItems(2).Text, lv.SelectedItems(0).SubItems(6).Text, lv.SelectedItems(0).SubItems(5).Text, lv.SelectedItems(0).SubItems(3).Text, bHouseId)
-            sol = shares.ShowDialog()
+            shares.ShowDialog()
             ' Both lists are reloaded because a sale adds a transaction as well as changing the
             ' holding.
             getlistportfoliodata()
@@ -102,8 +101,7 @@ Public Class frmPortfolio
             Exit Sub
         End If
         Dim shares As New frmSharesBuy(bHouseId)
-        Dim buy As DialogResult
-        buy = shares.ShowDialog()
+        shares.ShowDialog()
         getlistportfoliodata()
     End Sub
 
@@ -220,11 +218,8 @@ Public Class frmPortfolio
     End Sub
 
     Function updatedata()
-        Dim str As String
         If lvtr.SelectedItems.Count > 0 Then
-            str = lvtr.SelectedItems(0).Index
-            Dim ind As String = lvtr.Items(CInt(str)).Index.ToString
-            lvtr.Items(CInt(str)).SubItems(3).Text = txtprice.Text
+            lvtr.SelectedItems(0).SubItems(3).Text = txtprice.Text
             Dim a As Double
             If lvtr.SelectedItems(0).SubItems(2).Text = "Sold" Then
                 a = lvtr.SelectedItems(0).SubItems(3).Text / lvtr.SelectedItems(0).SubItems(4).Text
@@ -279,10 +274,6 @@ Public Class frmPortfolio
             clear()
         End If
 
-    End Sub
-
-    Private Sub cmdclose_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdclose.Click
-        Me.Close()
     End Sub
 
     Private Sub getlistportfoliodata()

@@ -30,7 +30,7 @@ Partial Public Class frmSharesBuy
         Me.BHouseID = bId
     End Sub
 
-    Function checkduplicvatevalue() As Boolean
+    Function checkduplicatevalue() As Boolean
         Dim dr As OleDbDataReader
         Try
             Dim str As String
@@ -75,7 +75,7 @@ Partial Public Class frmSharesBuy
             objmain.command.ExecuteNonQuery()
             Return True
         Catch ex As Exception
-            MsgBox(ex.Message, 0 + vbInformation)
+            MsgBox(ex.Message, vbInformation)
             Return False
         End Try
 
@@ -95,12 +95,12 @@ Partial Public Class frmSharesBuy
             objmain.command.ExecuteNonQuery()
             Return True
         Catch ex As Exception
-            MsgBox(ex.Message, 0 + vbInformation)
+            MsgBox(ex.Message, vbInformation)
             Return False
         End Try
 
     End Function
-    Function inserttransactio() As Boolean
+    Function inserttransaction() As Boolean
         Try
             Dim str As String
             shareidvalue()
@@ -118,7 +118,7 @@ Partial Public Class frmSharesBuy
             objmain.command.ExecuteNonQuery()
             Return True
         Catch ex As Exception
-            MsgBox(ex.Message, 0 + vbInformation)
+            MsgBox(ex.Message, vbInformation)
             Return False
 
         End Try
@@ -139,7 +139,7 @@ Partial Public Class frmSharesBuy
             objmain.command.ExecuteNonQuery()
             Return True
         Catch ex As Exception
-            MsgBox(ex.Message, 0 + vbInformation)
+            MsgBox(ex.Message, vbInformation)
             Return False
         End Try
 
@@ -172,17 +172,17 @@ Partial Public Class frmSharesBuy
         End If
     End Sub
     Private Sub frmSharesBuy_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim toopTip As New ToolTip
-        toopTip.SetToolTip(cmbsharename, "Select Share Name")
-        toopTip.SetToolTip(dtp, "Select Date")
+        Dim tip As New ToolTip
+        tip.SetToolTip(cmbsharename, "Select Share Name")
+        tip.SetToolTip(dtp, "Select Date")
 
-        toopTip.SetToolTip(txtnoofshares, "Total Noumber Of Share")
-        toopTip.SetToolTip(txtpriceofshare, "Total Price Of Share")
-        toopTip.SetToolTip(txtbuyshare, "Enter Buy Of Share")
-        toopTip.SetToolTip(txtprice, "Enter Price")
-        toopTip.SetToolTip(txtdivident, "Enter Divident")
-        toopTip.SetToolTip(cmdbuy, "Click Here For Buy Share")
-        toopTip.SetToolTip(cmdcancel, "Click Here For Cancel Of Buy Share")
+        tip.SetToolTip(txtnoofshares, "Total Noumber Of Share")
+        tip.SetToolTip(txtpriceofshare, "Total Price Of Share")
+        tip.SetToolTip(txtbuyshare, "Enter Buy Of Share")
+        tip.SetToolTip(txtprice, "Enter Price")
+        tip.SetToolTip(txtdivident, "Enter Divident")
+        tip.SetToolTip(cmdbuy, "Click Here For Buy Share")
+        tip.SetToolTip(cmdcancel, "Click Here For Cancel Of Buy Share")
         ' None keeps the dialog open. The update path later sets OK on success or Cancel on
         ' failure, either of which closes a modal dialog and tells the caller which.
         Me.DialogResult = DialogResult.None
@@ -249,7 +249,7 @@ Partial Public Class frmSharesBuy
         If validations() = False Then
             Exit Sub
         End If
-        If checkduplicvatevalue() = True Then
+        If checkduplicatevalue() = True Then
             MsgBox("This Share Is Allredy Available", vbInformation)
             objmain.command.Connection = objmain.conn
             ' The purchase row must be written before updatesharedata runs, because that method
@@ -269,7 +269,7 @@ Partial Public Class frmSharesBuy
             If result = MsgBoxResult.Yes Then
                 ' The new holding takes its quantity from txtnoofshares, which LostFocus sets to 0
                 ' plus the amount bought, and its price from txtprice.
-                If insertsharedata() AndAlso inserttransactio() Then
+                If insertsharedata() AndAlso inserttransaction() Then
                     MsgBox("Data Sucessfully Saved", vbInformation)
                 End If
 
@@ -362,7 +362,6 @@ Partial Public Class frmSharesBuy
         txtnoofshares.Text = sIHand + Val(txtbuyshare.Text)
     End Sub
     Function updatesharedata() As Boolean
-        Dim f As New frmSharesBuy
         Try
             Dim str As String
             gettotalprice()
@@ -376,7 +375,7 @@ Partial Public Class frmSharesBuy
             objmain.command.ExecuteNonQuery()
             Return True
         Catch ex As Exception
-            MsgBox(ex.Message, 0 + vbInformation)
+            MsgBox(ex.Message, vbInformation)
         End Try
 
     End Function
