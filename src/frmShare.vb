@@ -57,7 +57,7 @@ Partial Public Class frmShare
 
     End Sub
 
-    Private Sub frmBroker_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmShare_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '---Tooltip---
         Dim tp As New ToolTip
         tp.SetToolTip(txtName, " Enter Security Name")
@@ -68,7 +68,7 @@ Partial Public Class frmShare
 
         ' Saved shares load first, then the market securities that names are checked against.
         setData()
-        Call GetLIstBoxvalue()
+        Call GetListBoxValue()
 
         btnAdd.Enabled = True
         btnUpdate.Enabled = False
@@ -255,7 +255,7 @@ Partial Public Class frmShare
         End If
 
         ' Only an exact match in lb counts, so the name must be a market security read in
-        ' GetLIstBoxvalue.
+        ' GetListBoxValue.
         Index = lb.FindStringExact(txtName.Text)
 
         If Index = -1 Then
@@ -301,7 +301,7 @@ Partial Public Class frmShare
         End Try
 
     End Sub
-    Private Sub GetLIstBoxvalue()
+    Private Sub GetListBoxValue()
         Dim reader As MLReader
         reader = New MLReader
         Try
@@ -312,7 +312,6 @@ Partial Public Class frmShare
 
             lb.Items.Clear()
 
-            Dim s As String
             ' Each ReadMaster call moves to the next master record. The loop ends when no records
             ' are left.
             While reader.iMaRecordsLeft > 0
@@ -321,8 +320,7 @@ Partial Public Class frmShare
 
                 reader.ReadDay()
 
-                s = reader.sMaSecName
-                lb.Items.Add(s)
+                lb.Items.Add(reader.sMaSecName)
                 reader.ReadMaster()
 
             End While

@@ -52,27 +52,27 @@ Public Class frmpivotLevels
     End Sub
 
     '*************************************************************************
-    Private Sub GetLIstBoxvalue()
-        Dim obj As METALIBLib.MLReader = New METALIBLib.MLReader
+    Private Sub GetListBoxValue()
+        Dim reader As METALIBLib.MLReader = New METALIBLib.MLReader
 
 
         Try
 
-            obj.OpenDirectory(Me.txtchoosedirectery.Text)
+            reader.OpenDirectory(Me.txtchoosedirectery.Text)
             ' This first ReadMaster loads the first record. The one at the end of the loop loads
             ' the next, until iMaRecordsLeft reaches 0.
-            obj.ReadMaster()     ' get record structure
+            reader.ReadMaster()     ' get record structure
 
             lb.Items.Clear()
             lb1.Items.Clear()
             txtSAvail.Text = ""
             txtSSelect.Text = ""
 
-            While obj.iMaRecordsLeft > 0
-                obj.OpenSecurityByName(obj.sMaSecName)
-                obj.ReadDay()
-                lb.Items.Add(obj.sMaSecName)
-                obj.ReadMaster()     ' get record structure
+            While reader.iMaRecordsLeft > 0
+                reader.OpenSecurityByName(reader.sMaSecName)
+                reader.ReadDay()
+                lb.Items.Add(reader.sMaSecName)
+                reader.ReadMaster()     ' get record structure
             End While
 
         Catch ex As Exception
@@ -80,8 +80,8 @@ Public Class frmpivotLevels
         Finally
             ' Both closes run even when reading fails part way. In that case the lists keep
             ' whatever was added before the error.
-            obj.CloseSecurity()
-            obj.CloseDirectory()
+            reader.CloseSecurity()
+            reader.CloseDirectory()
         End Try
     End Sub
 
@@ -113,7 +113,6 @@ Public Class frmpivotLevels
     '*************************************************************************
     Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
         Dim d As New FolderBrowserDialog
-        Dim obj As METALIBLib.MLReader = New METALIBLib.MLReader
 
         If d.ShowDialog() = DialogResult.OK Then
             Me.txtchoosedirectery.Text = d.SelectedPath
@@ -297,7 +296,7 @@ Public Class frmpivotLevels
 
     '*************************************************************************
     Private Sub btnGetStocks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetStocks.Click
-        GetLIstBoxvalue()
+        GetListBoxValue()
 
     End Sub
 End Class
