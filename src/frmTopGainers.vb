@@ -43,10 +43,6 @@ Public Class frmTopGainers
         End If
     End Sub
 
-    Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
-    End Sub
-
     Private Sub cmdclear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdclear.Click
         clearForm()
     End Sub
@@ -55,7 +51,7 @@ Public Class frmTopGainers
         algoSort.sort(lv, e.Column)
     End Sub
 
-    Private Sub cmdBrowse_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
+    Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
         Dim browseDialog As New FolderBrowserDialog
         If browseDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             txtchoosedirectery.Text = browseDialog.SelectedPath

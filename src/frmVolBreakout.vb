@@ -14,13 +14,13 @@ Public Class frmVolBreakout
         ' -------------------------------------------------------------------
         ' VARIABLE LIST - END
         ' -------------------------------------------------------------------  
-        Dim object1 As System.Windows.Forms.ToolTip = New ToolTip()
-        object1.SetToolTip(dtp, " Select Last  Trade Date")
-        object1.SetToolTip(txtchoosedirectery, " Enter MetaStock File Path")
-        object1.SetToolTip(cmdBrowse, " Click Here For Choose MetaStock File Path")
-        object1.SetToolTip(cmdshowdata, " Click Here For Show MetaStock File")
-        object1.SetToolTip(cmdclear, " Click Here For Clear List View")
-        object1.SetToolTip(Button1, " Click Here For Get MetaStock Report")
+        Dim tip As System.Windows.Forms.ToolTip = New ToolTip()
+        tip.SetToolTip(dtp, " Select Last  Trade Date")
+        tip.SetToolTip(txtchoosedirectery, " Enter MetaStock File Path")
+        tip.SetToolTip(cmdBrowse, " Click Here For Choose MetaStock File Path")
+        tip.SetToolTip(cmdshowdata, " Click Here For Show MetaStock File")
+        tip.SetToolTip(cmdclear, " Click Here For Clear List View")
+        tip.SetToolTip(Button1, " Click Here For Get MetaStock Report")
         txtchoosedirectery.Text = getMetaDirectory()
 
         ' Space(20) keeps the last update apart from the fixed title text.

@@ -37,7 +37,6 @@ Public Class frmmaksNewfiftytwoweeks
     End Sub
     Private Sub cmdBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
         Dim fol As New FolderBrowserDialog
-        Dim msDirect As New MLReader
         If fol.ShowDialog() = Windows.Forms.DialogResult.OK Then
             txtchoosedirectery.Text = fol.SelectedPath()
         End If
@@ -46,8 +45,6 @@ Public Class frmmaksNewfiftytwoweeks
     Public Sub showData()
         reader = New MLReader
         Dim close, high, low As Double
-        Dim ldate As Date
-        Dim flaghigh, flaglow As Boolean
         Dim stockCount As Integer
         Dim past52weeksHigh, past52weeksLow As Double
         Dim dateStart As Date = dtp.Value
@@ -69,11 +66,8 @@ Public Class frmmaksNewfiftytwoweeks
                     reader.ReadDay()
                     close = reader.dSeClose
                     volume = reader.dSeVolume
-                    ldate = dtp.Value.AddDays(-1)
                     high = reader.dSeHigh
                     low = reader.dSeLow
-                    flaghigh = True
-                    flaglow = True
                     ' The past extremes are seeded from the record read after stepping back, not
                     ' from the chosen day's high and low held above.
                     reader.Seek(-2)
@@ -95,8 +89,6 @@ Public Class frmmaksNewfiftytwoweeks
                         Catch ex As Exception
                             ' The security's first record has been reached.
                             Exit While
-                        Finally
-                            ldate = ldate.AddDays(-1)
                         End Try
                     End While
                     ' now compare high & low to past52weeksHigh & past52weeksLow

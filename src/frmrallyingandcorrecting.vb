@@ -30,9 +30,6 @@ Public Class frmrallyingandcorrecting
     End Sub
 
 
-    Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 
-    End Sub
-
     Private Sub cmdclear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdclear.Click
         clearForm()
     End Sub
@@ -46,10 +43,9 @@ Public Class frmrallyingandcorrecting
         rep.showReport(lv, Label1.Text, Label6.Text, "Reports generated using TorroNo.             www.stockreports.example")
     End Sub
 
-    Private Sub cmdBrowse_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
+    Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
         Dim dlg As New FolderBrowserDialog
-        Dim dlgrslt As DialogResult = dlg.ShowDialog
-        If dlgrslt = DialogResult.OK Then
+        If dlg.ShowDialog = DialogResult.OK Then
             txtchoosedirectery.Text = dlg.SelectedPath
         End If
     End Sub

@@ -41,9 +41,9 @@ Public Class frmStockRallied
     End Sub
 
     Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
-        Dim obj1 As New FolderBrowserDialog
-        If obj1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtchoosedirectery.Text = obj1.SelectedPath
+        Dim fd As New FolderBrowserDialog
+        If fd.ShowDialog = Windows.Forms.DialogResult.OK Then
+            txtchoosedirectery.Text = fd.SelectedPath
         End If
     End Sub
 
@@ -106,29 +106,29 @@ Public Class frmStockRallied
         reader = New MLReader
         Try
             Dim serial_no As Integer = 0
-            Dim aDouble As Double
+            Dim percentChange As Double
             reader.OpenDirectory(txtchoosedirectery.Text)
             reader.ReadMaster()
             Dim st, en As Date
             Dim sc, ec, v As Double
-            Dim staL, [enD] As Boolean
+            Dim startFound, endFound As Boolean
 
             While reader.iMaRecordsLeft > 0
                 Try
                     reader.OpenSecurityByName(reader.sMaSecName)
-                    staL = False : [enD] = False
+                    startFound = False : endFound = False
                     st = stDate
                     en = endDate
 
 
                     ' Steps the start forward one day at a time until a record is found, which
                     ' skips holidays at the start of the week.
-                    While staL = False AndAlso st <= en
+                    While startFound = False AndAlso st <= en
                         Try
                             reader = seekByDate(CType(st.ToString("yyyyMMdd"), Integer), reader)
                             reader.ReadDay()
                             sc = reader.dSeClose
-                            staL = True
+                            startFound = True
                         Catch ex As Exception
                             st = st.AddDays(1)
                         End Try
@@ -137,40 +137,40 @@ Public Class frmStockRallied
                     ' Steps the end back one day at a time. The bound on st means it never goes
                     ' past the start day found above. If no start was found, st is already past en
                     ' and this loop is skipped.
-                    While [enD] = False AndAlso st <= en
+                    While endFound = False AndAlso st <= en
                         Try
                             reader = seekByDate(CType(en.ToString("yyyyMMdd"), Integer), reader)
                             reader.ReadDay()
                             ec = reader.dSeClose
                             v = reader.dSeVolume
 
-                            [enD] = True
+                            endFound = True
                         Catch ex As Exception
                             en = en.AddDays(-1)
                         End Try
                     End While
 
-                    If [enD] = True Then
-                        If staL = True Then
+                    If endFound = True Then
+                        If startFound = True Then
                             ' Taken before the Add, so it is the index of the row about to be
                             ' added.
                             serial_no = lv.Items.Count
                             ' Rounded to two decimals before the threshold test, so 9.995 becomes
                             ' 10.00 and is listed. Example: 50 to 56 gives 12.00, marked Up.
-                            aDouble = CType(Format(CType(((ec - sc) * 100) / sc, Double), "0.00"), Double)
-                            If aDouble >= 10.0# Or aDouble <= -10.0# Then
+                            percentChange = CType(Format(((ec - sc) * 100) / sc, "0.00"), Double)
+                            If percentChange >= 10.0# Or percentChange <= -10.0# Then
                                 lv.Items.Add(CType(serial_no + 1, String))
                                 ' Shows the picked date, not the start or end of the week.
                                 lv.Items(serial_no).SubItems.Add(dtp.Value.ToShortDateString())
                                 lv.Items(serial_no).SubItems.Add(reader.sMaSecName)
-                                lv.Items(serial_no).SubItems.Add(Format(CType(sc, Double), "0.000"))
-                                lv.Items(serial_no).SubItems.Add(Format(CType(ec, Double), "0.000"))
+                                lv.Items(serial_no).SubItems.Add(Format(sc, "0.000"))
+                                lv.Items(serial_no).SubItems.Add(Format(ec, "0.000"))
                                 ' The percentage is shown without its sign. The direction goes in
                                 ' the Status column and the row colour.
-                                lv.Items(serial_no).SubItems.Add(IIf(aDouble < 0.0#, -1.0# * aDouble, aDouble))
-                                lv.Items(serial_no).SubItems.Add(Format(CType(v, Double), "0.000"))
+                                lv.Items(serial_no).SubItems.Add(IIf(percentChange < 0.0#, -1.0# * percentChange, percentChange))
+                                lv.Items(serial_no).SubItems.Add(Format(v, "0.000"))
                                 lv.Items(serial_no).SubItems.Add(st.DayOfWeek.ToString() & " / " & en.DayOfWeek.ToString())
-                                If aDouble < 0 Then
+                                If percentChange < 0 Then
                                     lv.Items(serial_no).SubItems.Add("Down")
                                     lv.Items(serial_no).BackColor = Color.Red
                                     lv.Items(serial_no).ForeColor = Color.White

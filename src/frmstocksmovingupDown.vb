@@ -22,8 +22,8 @@ Public Class frmstocksmovingupDown
         ' An empty list is reported as missing data because errors for single stocks are dropped
         ' silently.
         If Me.lv.Items.Count < 1 Then
-            MsgBox("DATA for this Date is not available/updated, please choose another Date in the LAST TRADED date option.", 64)
-        Else : MsgBox("Report Generated.", 64)
+            MsgBox("DATA for this Date is not available/updated, please choose another Date in the LAST TRADED date option.", MsgBoxStyle.Information)
+        Else : MsgBox("Report Generated.", MsgBoxStyle.Information)
         End If
     End Sub
 
@@ -35,7 +35,7 @@ Public Class frmstocksmovingupDown
         algoSort.sort(Me.lv, e.Column)
     End Sub
 
-    Private Sub cmdBrowse_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
+    Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
         Dim fld As New Windows.Forms.FolderBrowserDialog()
         If fld.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Me.txtchoosedirectery.Text = fld.SelectedPath
@@ -57,12 +57,12 @@ Public Class frmstocksmovingupDown
 
     Function isValid() As Boolean
         If StrComp(Me.txtchoosedirectery.Text, "") = 0 Then
-            MsgBox("Please specify MetaStock data directory.", 64)
+            MsgBox("Please specify MetaStock data directory.", MsgBoxStyle.Information)
             Me.txtchoosedirectery.Focus()
             Return False
         End If
         If Me.dtp.Value > Now Then
-            MsgBox("Future date cannot be selected.", 64)
+            MsgBox("Future date cannot be selected.", MsgBoxStyle.Information)
             Me.dtp.Focus()
             Return False
         End If
@@ -174,7 +174,7 @@ Public Class frmstocksmovingupDown
                 reader.ReadMaster()
             Loop
         Catch EX As Exception
-            MsgBox(EX.Message, 16)
+            MsgBox(EX.Message, MsgBoxStyle.Critical)
         Finally
             ' This runs even when OpenDirectory fails. Each run then creates a new reader.
             reader.CloseDirectory()
