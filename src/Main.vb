@@ -87,13 +87,13 @@ Module Main
     ''' starts.
     ''' </summary>
     Public Sub uninstallProduct()
-        Dim uninstallKey, prodPath As String
+        Dim sysDir, prodPath As String
         Dim totArgs As String() = System.Environment.GetCommandLineArgs
         For Each currentArg As String In totArgs
             If currentArg.Split("=")(0).ToLower = "/u" Then
                 prodPath = currentArg.Split("=")(1)
-                uninstallKey = Environment.GetFolderPath(Environment.SpecialFolder.System)
-                Dim pInf As New Diagnostics.ProcessStartInfo(uninstallKey & "\msiexec.exe", "/i " & prodPath)
+                sysDir = Environment.GetFolderPath(Environment.SpecialFolder.System)
+                Dim pInf As New Diagnostics.ProcessStartInfo(sysDir & "\msiexec.exe", "/i " & prodPath)
                 Diagnostics.Process.Start(pInf)
                 Application.Exit()
                 End

@@ -71,7 +71,7 @@ Public Class frmlogin
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        If MsgBox("You would not able to get live date from internet" + Chr(13) + Chr(10) + "Do You wish Continue", 324) = 6 Then
+        If MsgBox("You would not able to get live date from internet" + Chr(13) + Chr(10) + "Do You wish Continue", MsgBoxStyle.YesNo Or MsgBoxStyle.Information Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
             logged = False
             Me.Close()
         Else
