@@ -211,24 +211,24 @@ Public Class frmPL
     Sub showdata()
 
         Dim profit As Double = 0
-        Dim avp As Double
-        Dim tPrice As Double = 0
+        Dim paperProfit As Double
+        Dim totalProfit As Double = 0
 
         fillData()
 
         profit = getProfit()
 
-        avp = getProfitByShare()
+        paperProfit = getProfitByShare()
 
         ' Net result is realised gain on sales in the range plus paper gain on shares still held
         ' at the end date. For example, 1000 from getProfit plus 3000 from getProfitByShare shows
         ' 4000.00.
-        tPrice = avp + profit
+        totalProfit = paperProfit + profit
 
-        txtProfit.Text = Format(tPrice, "0.00")
+        txtProfit.Text = Format(totalProfit, "0.00")
 
         ' A result of exactly zero is labelled as profit.
-        If tPrice < 0 Then
+        If totalProfit < 0 Then
             Label9.Text = "Loss of Rs."
         Else
             Label9.Text = "Profit of Rs."
@@ -374,7 +374,7 @@ Public Class frmPL
         Dim comPL As New OleDbCommand
         Dim rdPL As OleDbDataReader
         Dim sId As Integer
-        Dim publicProfit As Double = 0
+        Dim realisedProfit As Double = 0
         Dim sql As String = "select shareId, sum(transacQty*price), sum(transacQty) " & _
                              " from transactions where bHId = " & bHouseId & " and transacDate >= #" & dtp.Value.ToShortDateString & _
                              "# and  transacDate <= #" & dtp2.Value.ToShortDateString & _
@@ -411,7 +411,7 @@ Public Class frmPL
                     ' The average counts every buy up to the end date, not just buys inside the
                     ' range, so the cost basis includes earlier holdings.
                     avp = avgPrice(sId)
-                    publicProfit += sAmount - (avp * NS)
+                    realisedProfit += sAmount - (avp * NS)
 
                 End If
             Loop
@@ -425,7 +425,7 @@ Public Class frmPL
             If Not rdPL Is Nothing Then rdPL.Close()
         End Try
 
-        Return publicProfit
+        Return realisedProfit
 
 
     End Function
@@ -442,7 +442,7 @@ Public Class frmPL
         Dim comPL As New OleDbCommand
         Dim rdPL As OleDbDataReader
         Dim sId As Integer
-        Dim privateProfit As Double = 0
+        Dim paperProfit As Double = 0
         Dim avp, cp As Double
         Dim sql As String = "select t.shareId, s.shareName, sum(t.transacQty) " & _
                              " from transactions t inner join shareTable s on t.shareId = s.shareId where t.bHId = " & bHouseId & _
@@ -486,7 +486,7 @@ Public Class frmPL
                     ' which values the holding at nothing.
                     cp = getPrice(sName)
 
-                    privateProfit += (finalNS * cp) - (finalNS * avp)
+                    paperProfit += (finalNS * cp) - (finalNS * avp)
 
                 End If
             Loop
@@ -500,7 +500,7 @@ Public Class frmPL
             If Not rdPL Is Nothing Then rdPL.Close()
         End Try
 
-        Return privateProfit
+        Return paperProfit
 
 
     End Function

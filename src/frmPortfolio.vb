@@ -292,7 +292,7 @@ Public Class frmPortfolio
                 objmain.conn.Close()
             End If
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = commandstring.ToString
+            objmain.command.CommandText = commandstring
             objmain.conn.Open()
             reader = objmain.command.ExecuteReader
             lv.Items.Clear()
@@ -354,7 +354,7 @@ Public Class frmPortfolio
                 objmain.conn.Close()
             End If
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = commandstring.ToString
+            objmain.command.CommandText = commandstring
             objmain.conn.Open()
             reader = objmain.command.ExecuteReader
             lv.Items.Clear()
@@ -411,7 +411,7 @@ Public Class frmPortfolio
                      ",transacshare='0'  where transacid= ?"
             End If
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             ' OLE DB binds "?" parameters by position, not by name. The three values must be added
             ' in the same order as the placeholders: quantity, price, transaction id.
             objmain.command.Parameters.Clear()
@@ -440,7 +440,7 @@ Public Class frmPortfolio
             str = " update shares set shareinhand='" & totalshare & "', price='" & totalprice & _
                   "' where shareID= " & lv.SelectedItems(0).SubItems(6).Text & " and  BHID= " & bHouseId & " "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.ExecuteNonQuery()
             updatesharedata = True
         Catch ex As Exception
@@ -463,7 +463,7 @@ Public Class frmPortfolio
              "and BHId = " & bHouseId & " "
 
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = commandstring.ToString
+            objmain.command.CommandText = commandstring
             reader = objmain.command.ExecuteReader
             ' A share with no bought quantity is priced 0, not at an earlier share's price.
             totalprice = 0
@@ -637,7 +637,7 @@ Public Class frmPortfolio
             commandstring = " select transacdate,transacshare,price,transacqty,transacid  FROM transactions where shareId = " & _
                             lv.SelectedItems(0).SubItems(6).Text & " and  BHId = " & bHouseId & " order by transacdate, transacid "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = commandstring.ToString
+            objmain.command.CommandText = commandstring
             reader = objmain.command.ExecuteReader
             lvtr.Items.Clear()
 

@@ -36,7 +36,7 @@ Partial Public Class frmSharesBuy
             Dim str As String
             str = "select count(*) from shares  where sharename=? and  BHId = " & BHouseID & " "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             objmain.command.Parameters.AddWithValue("?", Convert.ToString(cmbsharename.SelectedItem))
             dr = objmain.command.ExecuteReader
@@ -66,7 +66,7 @@ Partial Public Class frmSharesBuy
             shareidvalue()
             str = "INSERT INTO shares(sharename,dividend,price,shareinhand, shareId, BHId ) values(?, ?, ?, ?, " & shareid & ", " & BHouseID & " ) "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             objmain.command.Parameters.AddWithValue("?", cmbsharename.Text)
             objmain.command.Parameters.AddWithValue("?", txtdivident.Text)
@@ -88,7 +88,7 @@ Partial Public Class frmSharesBuy
             shareidvalue()
             str = "INSERT INTO transactions(shareid,transacshare,transacdate,price,transacqty) values('" & id & "','1' ,'" & Now.ToShortDateString & "',?,?)"
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             objmain.command.Parameters.AddWithValue("?", txtprice.Text)
             objmain.command.Parameters.AddWithValue("?", txtnoofshares.Text)
@@ -111,7 +111,7 @@ Partial Public Class frmSharesBuy
              dtp.Value.ToShortDateString _
              & "', ?, ?, " & BHouseID & " ) "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             objmain.command.Parameters.AddWithValue("?", txtprice.Text)
             objmain.command.Parameters.AddWithValue("?", txtbuyshare.Text)
@@ -132,7 +132,7 @@ Partial Public Class frmSharesBuy
             dtp.Value.ToShortDateString _
             & "', ?, ?, " & BHouseID & " ) "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             objmain.command.Parameters.AddWithValue("?", txtprice.Text)
             objmain.command.Parameters.AddWithValue("?", txtbuyshare.Text)
@@ -150,7 +150,7 @@ Partial Public Class frmSharesBuy
             Dim str As String
             str = "select sharename from shareTable order by sharename "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             dr = objmain.command.ExecuteReader
             ' Removes the designer's sample names before the list is filled from shareTable.
@@ -205,7 +205,7 @@ Partial Public Class frmSharesBuy
             Dim str As String
             str = "select dividend,price,shareinhand from shares where sharename=? and BHId = " & BHouseID & " "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             objmain.command.Parameters.AddWithValue("?", Convert.ToString(cmbsharename.SelectedItem))
             dr = objmain.command.ExecuteReader
@@ -286,7 +286,7 @@ Partial Public Class frmSharesBuy
             ' CLng makes the maximum numeric. Compared as text, "9" would sort above "10".
             str = "SELECT Max(CLng(shareid)) FROM shares"
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             dr = objmain.command.ExecuteReader
             While dr.Read
@@ -311,7 +311,7 @@ Partial Public Class frmSharesBuy
             Dim str As String
             str = " select shareid from shareTable where sharename=?"
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             objmain.command.Parameters.AddWithValue("?", Convert.ToString(cmbsharename.SelectedItem))
             dr = objmain.command.ExecuteReader
@@ -340,7 +340,7 @@ Partial Public Class frmSharesBuy
             str = "select sum( price * TransacQty ), sum( TransacQty ) from  transactions " & _
                   " where  shareid  = " & shareid & " and transacShare = '1' and BHId = " & BHouseID & " "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             dr = objmain.command.ExecuteReader
             While dr.Read
@@ -367,7 +367,7 @@ Partial Public Class frmSharesBuy
             gettotalprice()
             str = " update shares set shareinhand=?, price='" & totalprice & "'" & " where shareid= " & shareid & " and BHId = " & BHouseID & " "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.Parameters.Clear()
             ' The new quantity comes from txtnoofshares, which txtbuyshare_LostFocus sets to the
             ' held quantity plus the amount bought.

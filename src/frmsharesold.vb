@@ -44,7 +44,7 @@ Public Class frmsharesold
             Dim str As String = "UPDATE shares set shareinhand='" & txttotalshare.Text & "' where  shareid = " & shareid & _
                                 " and BHId = " & bHouseId & " "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             objmain.command.ExecuteNonQuery()
             Return True
 
@@ -64,7 +64,7 @@ Public Class frmsharesold
             Dim str As String = "select sum(Transacqty) from transactions where shareId = " & shareid & " and " & _
                                 "BHId = " & bHouseId & " and transacShare = '1' and transacDate <= #" & dtp.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "# "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             newdr = objmain.command.ExecuteReader
             While newdr.Read
                 ' SUM gives one row, which is DBNull when no transactions match, so the total
@@ -80,7 +80,7 @@ Public Class frmsharesold
             str = "select sum(Transacqty) from transactions where shareId = " & shareid & " and " & _
                                 "BHId = " & bHouseId & " and transacShare = '0' and transacDate <= #" & dtp.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "# "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             newdr = objmain.command.ExecuteReader
             While newdr.Read
                 If Not IsDBNull(newdr(0)) Then
@@ -112,7 +112,7 @@ Public Class frmsharesold
             "(" & shareid & ", '0' , ?, ?, " & _
                 "?, " & bHouseId & " ) "
             objmain.command.Connection = objmain.conn
-            objmain.command.CommandText = str.ToString
+            objmain.command.CommandText = str
             ' OleDb binds "?" placeholders by position, so the three values must be added in the
             ' order date, price, quantity. Clearing first drops parameters left on the shared
             ' command.
