@@ -192,12 +192,12 @@ Public Class HandleIndices
                 ' Rows with a NULL symbol are skipped.
                 If IsDBNull(dReader.Item(0)) = False Then
                     Dim curSym As String = dReader.Item(0)
-                    ''Earlier if RootSym (current security) isn't there then add to Collection
+                    ''Earlier if curSym (current security) isn't there then add to Collection
                     If Not mMasters.Contains(curSym) Then
                         mMasters.Add(curSym, New Master)
                     End If
 
-                    '' Create/Add data in CurRoot Masters Security Collection
+                    '' Create/Add data in curMaster's Security Collection
                     Dim curMaster As Master = mMasters(curSym)
                     curMaster.mSym = dReader.Item(0)
                     curMaster.mName = dReader.Item(0)
